@@ -471,7 +471,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
             MessageBox.Show("Torchic Used Ember! It's Not Very Effective...", "Battle Box", _
         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            prgStarter.Value = 0
+            prgRival.Value = 0
             MessageBox.Show("Mudkip Fainted!", "Battle Box", _
                           MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Hide()
@@ -655,7 +655,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmWin.Hide()
             End Try
         End If
-        intDamageFromYou = CInt((((4.8 * dbl7MudkipBaseAttack * 50) / dbl6TreeckoBaseAttack) / 50 + 2) * int3Dmg / 100)
+        intDamageFromYou = CInt((((4.8 * dbl7MudkipBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50 + 2) * int3Dmg / 100)
         Try
             prgRival.Value -= intDamageFromYou
             MessageBox.Show("Mudkip Used Tackle!", "Battle Box", _
@@ -790,7 +790,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
             MessageBox.Show("Treecko Used Pound!", "Battle Box", _
         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            prgStarter.Value = 0
+            prgRival.Value = 0
             MessageBox.Show("Torchic Fainted!", "Battle Box", _
                           MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Hide()
@@ -814,28 +814,29 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmWin.Hide()
             End Try
         ElseIf int1Attack = 2 Then
-            If intGrowlUsedYou = 1 Then
+            intGrowlUsedGoon += 1
+            If intGrowlUsedGoon = 1 Then
                 ' Growl values come from this fixed table. The sixth entry, 2.75, is the floor.
                 dbl7TreeckoBaseAttack = 7.26
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 2 Then
+            ElseIf intGrowlUsedGoon = 2 Then
                 dbl7TreeckoBaseAttack = 5.5
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 3 Then
+            ElseIf intGrowlUsedGoon = 3 Then
                 dbl7TreeckoBaseAttack = 4.4
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 4 Then
+            ElseIf intGrowlUsedGoon = 4 Then
                 dbl7TreeckoBaseAttack = 3.63
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 5 Then
+            ElseIf intGrowlUsedGoon = 5 Then
                 dbl7TreeckoBaseAttack = 3.19
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 6 Then
+            ElseIf intGrowlUsedGoon = 6 Then
                 dbl7TreeckoBaseAttack = 2.75
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -943,27 +944,28 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmWin.Hide()
             End Try
         ElseIf int1Attack = 2 Then
-            If intGrowlUsedYou = 1 Then
+            intGrowlUsedGoon += 1
+            If intGrowlUsedGoon = 1 Then
                 dbl7TreeckoBaseAttack = 7.26
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 2 Then
+            ElseIf intGrowlUsedGoon = 2 Then
                 dbl7TreeckoBaseAttack = 5.5
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 3 Then
+            ElseIf intGrowlUsedGoon = 3 Then
                 dbl7TreeckoBaseAttack = 4.4
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 4 Then
+            ElseIf intGrowlUsedGoon = 4 Then
                 dbl7TreeckoBaseAttack = 3.63
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 5 Then
+            ElseIf intGrowlUsedGoon = 5 Then
                 dbl7TreeckoBaseAttack = 3.19
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 6 Then
+            ElseIf intGrowlUsedGoon = 6 Then
                 dbl7TreeckoBaseAttack = 2.75
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1043,7 +1045,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             MessageBox.Show("Treecko Used Absorb! Treecko Regained Health! " & _
            "It's Not Very Effective...", "Battle Box", _
            MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            prgStarter.Value = 0
+            prgRival.Value = 0
             MessageBox.Show("Torchic Fainted!", "Battle Box", _
                           MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Hide()
@@ -1067,27 +1069,28 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmGameOver.Show()
             End Try
         ElseIf int1Attack = 2 Then
-            If intGrowlUsedYou = 1 Then
+            intGrowlUsedGoon += 1
+            If intGrowlUsedGoon = 1 Then
                 dbl7TreeckoBaseAttack = 7.26
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 2 Then
+            ElseIf intGrowlUsedGoon = 2 Then
                 dbl7TreeckoBaseAttack = 5.5
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 3 Then
+            ElseIf intGrowlUsedGoon = 3 Then
                 dbl7TreeckoBaseAttack = 4.4
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 4 Then
+            ElseIf intGrowlUsedGoon = 4 Then
                 dbl7TreeckoBaseAttack = 3.63
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 5 Then
+            ElseIf intGrowlUsedGoon = 5 Then
                 dbl7TreeckoBaseAttack = 3.19
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf intGrowlUsedYou = 6 Then
+            ElseIf intGrowlUsedGoon = 6 Then
                 dbl7TreeckoBaseAttack = 2.75
                 MessageBox.Show("Torchic Used Growl! Treecko's Attack Fell!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

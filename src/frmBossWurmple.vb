@@ -656,7 +656,7 @@ Public Class frmBossWurmple
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
                 MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * RNGRenband / 100)
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -780,7 +780,7 @@ Public Class frmBossWurmple
         'Generate an RNG for move accuracies.
         Dim RNGRSS As Integer = RNG.Next(1, 3)
         Dim RNGWurm As Integer = RNG.Next(85, 101)
-        If intSSUsedWorm <= 1 Then
+        If intSSUsedWorm >= 1 Then
             If RNGRSS = 1 Then
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
@@ -848,6 +848,24 @@ Public Class frmBossWurmple
             Else
                 dbl6WurmpleBaseDefense = 2
                 MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+            If RNGRSS = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
+                Try
+                    prgStarter.Value = prgStarter.Value - intDamageToYou
+                    MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Catch ex As Exception
+                    MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    prgStarter.Value = 0
+                    MessageBox.Show("Treecko Fainted!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Me.Hide()
+                    frmStarter.Hide()
+                    frmGameOver.Show()
+                    frmZigzagoon.Hide()
+                End Try
+            Else
+                intSSUsedWorm = intSSUsedWorm + 1
+                MessageBox.Show("Wurmple Used String Shot! Treecko's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
         End If

@@ -201,24 +201,24 @@ Public Class frmWurmple
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
                     End Try
-                    Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
-                    Try
-                        prgWurmple.Value -= dblDamageToWorm
-                        MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    Catch ex As Exception
-                        MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        prgWurmple.Value = 0
-                        MessageBox.Show("Wurmple Fainted!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        Me.Hide()
-                        frmRival.Show()
-                    End Try
                 Else
                     ' The counter keeps rising past 4. Every test treats 4 and above alike, so the
                     ' extra counts change nothing.
                     intSSUsedWorm += 1
                     MessageBox.Show("Wurmple Used String Shot! Torchic's Speed Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
+                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                Try
+                    prgWurmple.Value -= dblDamageToWorm
+                    MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Catch ex As Exception
+                    MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    prgWurmple.Value = 0
+                    MessageBox.Show("Wurmple Fainted!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Me.Hide()
+                    frmRival.Show()
+                End Try
             End If
         End If
         ' End-of-turn burn. A red ForeColor on lblBurn is the only burn flag. The designer draws
@@ -691,7 +691,7 @@ Public Class frmWurmple
                     MessageBox.Show("Wurmple Used String Shot! Torchic's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Else
-                If intSSUsedWorm >= 1 And intSSUsedWorm < 4 Then
+                If intSSUsedWorm >= 4 Then
                     If intHit = 1 Then
                         Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
@@ -927,7 +927,7 @@ Public Class frmWurmple
             Else
                 intSSUsedWorm += 1
                 MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
+                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -975,7 +975,7 @@ Public Class frmWurmple
                     MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Else
-                If intSSUsedWorm >= 1 And intSSUsedWorm < 4 Then
+                If intSSUsedWorm >= 4 Then
                     If intHit = 1 Then
                         Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
@@ -1138,16 +1138,16 @@ Public Class frmWurmple
     End Sub
 
     ''' <summary>
-    ''' Treecko's Leer turn. The count is raised before branching, so the first Leer reads 1. The
-    ''' outer test is taken when the counter is 2 or less, and in that case Wurmple acts before the
-    ''' defense drop.
+    ''' Treecko's Leer turn. The count is raised before branching, so the first Leer reads 1. As in
+    ''' Pound, Treecko moves first at a counter of 0 or 1, and Wurmple acts before the defense drop
+    ''' from 2 on.
     ''' </summary>
     Private Sub btnLeer_Click(sender As Object, e As EventArgs) Handles btnLeer.Click
         intLeerUsed += 1
         Dim intHit As Integer = RNG.Next(1, 3)
         Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
         ' Leer deals no damage, so no player roll is drawn.
-        If intSSUsedWorm <= 2 And intSSUsedWorm < 4 Then
+        If intSSUsedWorm >= 2 And intSSUsedWorm < 4 Then
             If intHit = 1 Then
                 Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
@@ -1217,6 +1217,24 @@ Public Class frmWurmple
                     dbl3WurmpleBaseDefense = 1.75
                     MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
+                If intHit = 1 Then
+                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Try
+                        prgStarter.Value -= dblDamageToStarter
+                        MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Catch ex As Exception
+                        MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        prgStarter.Value = 0
+                        MessageBox.Show("Treecko Fainted!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        Me.Hide()
+                        frmStarter.Hide()
+                        frmGameOver.Show()
+                        frmZigzagoon.Hide()
+                    End Try
+                Else
+                    intSSUsedWorm += 1
+                    MessageBox.Show("Wurmple Used String Shot! Treecko's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
             Else
                 If intHit = 1 Then
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
@@ -1235,6 +1253,28 @@ Public Class frmWurmple
                 Else
                     intSSUsedWorm += 1
                     MessageBox.Show("Wurmple Used String Shot! Treecko's Speed Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                If intLeerUsed = 1 Then
+                    dbl3WurmpleBaseDefense = 4.62
+                    MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ElseIf intLeerUsed = 2 Then
+                    dbl3WurmpleBaseDefense = 3.5
+                    MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ElseIf intLeerUsed = 3 Then
+                    dbl3WurmpleBaseDefense = 2.8
+                    MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ElseIf intLeerUsed = 4 Then
+                    dbl3WurmpleBaseDefense = 2.31
+                    MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ElseIf intLeerUsed = 5 Then
+                    dbl3WurmpleBaseDefense = 2.03
+                    MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ElseIf intLeerUsed = 6 Then
+                    dbl3WurmpleBaseDefense = 1.75
+                    MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Else
+                    dbl3WurmpleBaseDefense = 1.75
+                    MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             End If
         End If

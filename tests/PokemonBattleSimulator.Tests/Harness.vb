@@ -87,18 +87,25 @@ Friend Module Harness
 
     Private Sub StartThread()
         Dim ready As New ManualResetEvent(False)
+        Dim failure As ExceptionDispatchInfo = Nothing
         Dim loopThread As New Thread(Sub()
-                                         Host = New Control()
-                                         Dim handle = Host.Handle
-                                         Clock = New Windows.Forms.Timer With {.Interval = 10}
-                                         Clock.Start()
+                                         Try
+                                             Dim started = New Control()
+                                             Dim handle = started.Handle
+                                             Clock = New Windows.Forms.Timer With {.Interval = 10}
+                                             Clock.Start()
+                                             Host = started
+                                         Catch ex As Exception
+                                             failure = ExceptionDispatchInfo.Capture(ex)
+                                         End Try
                                          ready.Set()
-                                         Application.Run()
+                                         If Host IsNot Nothing Then Application.Run()
                                      End Sub)
         loopThread.SetApartmentState(ApartmentState.STA)
         loopThread.IsBackground = True
         loopThread.Start()
         ready.WaitOne()
+        If failure IsNot Nothing Then failure.Throw()
         For Each field In GetType(Module1).GetFields(BindingFlags.Public Or BindingFlags.Static)
             Initial(field) = field.GetValue(Nothing)
         Next

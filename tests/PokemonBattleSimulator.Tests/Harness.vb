@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Runtime.CompilerServices
 Imports System.Runtime.ExceptionServices
 Imports System.Threading
 
@@ -90,6 +91,10 @@ Friend Module Harness
         Dim failure As ExceptionDispatchInfo = Nothing
         Dim loopThread As New Thread(Sub()
                                          Try
+                                             ' Mono's GDI+ opens and closes its own X connection when it starts. Were that the
+                                             ' server's only client, Xvfb would reset and could cut the forms' connection opened
+                                             ' just after it; so the forms' X driver connects first and stays connected.
+                                             RuntimeHelpers.RunClassConstructor(GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI").TypeHandle)
                                              Dim started = New Control()
                                              Dim handle = started.Handle
                                              Clock = New Windows.Forms.Timer With {.Interval = 10}

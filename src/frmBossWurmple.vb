@@ -91,8 +91,9 @@ Public Class frmBossWurmple
                 Try
                     ' Setting ProgressBar.Value below Minimum throws, so a hit larger than the
                     ' remaining health drops into the Catch. That is the only place a faint is
-                    ' handled. A hit that leaves exactly 0 is accepted, so the battle carries on.
+                    ' handled, so a hit that leaves exactly 0 is thrown there too.
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -104,12 +105,14 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
                 ' Scratch uses 40 where Tackle uses 50. With attack equal to defence, 3.52 + 2 =
                 ' 5.52, giving 5 damage at a roll of 85 and 6 at 100.
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -120,6 +123,7 @@ Public Class frmBossWurmple
                     ' here, and no stored level changes.
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -127,6 +131,7 @@ Public Class frmBossWurmple
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -135,12 +140,14 @@ Public Class frmBossWurmple
                     MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             End If
         Else
             Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -149,11 +156,13 @@ Public Class frmBossWurmple
                 MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
             If RNGRSS = 1 Then
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -163,6 +172,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -172,10 +182,11 @@ Public Class frmBossWurmple
         ' The burn is stored only as lblBurn's colour. The label is white on the white form, so it
         ' stays invisible until Ember turns it red, and this check reads that colour. Only
         ' Torchic's three handlers apply this 2-point tick, after both sides have moved. A tick
-        ' past 0 throws and counts as Wurmple fainting, just like a direct hit.
+        ' to 0 or past it counts as Wurmple fainting, just like a direct hit.
         If lblBurn.ForeColor = Color.Red Then
             Try
                 prgWurmple.Value = prgWurmple.Value - 2
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -184,6 +195,7 @@ Public Class frmBossWurmple
                 MessageBox.Show("Torchic Grew to Level 7", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -207,6 +219,7 @@ Public Class frmBossWurmple
                     Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
                     Try
                         prgStarter.Value = prgStarter.Value - intDamageToYou
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -216,6 +229,7 @@ Public Class frmBossWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm = intSSUsedWorm + 1
@@ -226,6 +240,7 @@ Public Class frmBossWurmple
                     Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
                     Try
                         prgStarter.Value = prgStarter.Value - intDamageToYou
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -235,6 +250,7 @@ Public Class frmBossWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm = intSSUsedWorm + 1
@@ -367,6 +383,7 @@ Public Class frmBossWurmple
                     Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
                     Try
                         prgStarter.Value = prgStarter.Value - intDamageToYou
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -376,6 +393,7 @@ Public Class frmBossWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm = intSSUsedWorm + 1
@@ -386,6 +404,7 @@ Public Class frmBossWurmple
                     Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
                     Try
                         prgStarter.Value = prgStarter.Value - intDamageToYou
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -395,6 +414,7 @@ Public Class frmBossWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm = intSSUsedWorm + 1
@@ -405,6 +425,7 @@ Public Class frmBossWurmple
         If lblBurn.ForeColor = Color.Red Then
             Try
                 prgWurmple.Value = prgWurmple.Value - 2
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -413,6 +434,7 @@ Public Class frmBossWurmple
                 MessageBox.Show("Torchic Grew to Level 7", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -427,6 +449,7 @@ Public Class frmBossWurmple
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -436,6 +459,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
                 ' Ember reads the special stats and multiplies by 1.5 and 2. With equal special
                 ' attack and special defence, 5.52 × 3 = 16.56, giving 14 damage at a roll of 85
@@ -443,6 +467,7 @@ Public Class frmBossWurmple
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -451,11 +476,13 @@ Public Class frmBossWurmple
                     MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
                 ' intBurnRate is only read here, so the burn lands only when it already holds 1.
-                ' Each landing halves dbl6WurmpleBaseAttack again, so successive burns give A,
-                ' A/2, A/4. A later Growl overwrites the result with its fixed table value.
-                If intBurnRate = 1 Then
+                ' The first landing halves dbl6WurmpleBaseAttack, and an Ember on a burned
+                ' Wurmple halves nothing more. A later Growl overwrites the result with its fixed
+                ' table value.
+                If intBurnRate = 1 And lblBurn.ForeColor <> Color.Red Then
                     lblBurn.ForeColor = Color.Red
                     dbl6WurmpleBaseAttack = dbl6WurmpleBaseAttack / 2
                 End If
@@ -465,6 +492,7 @@ Public Class frmBossWurmple
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -473,8 +501,9 @@ Public Class frmBossWurmple
                     MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
-                If intBurnRate = 1 Then
+                If intBurnRate = 1 And lblBurn.ForeColor <> Color.Red Then
                     lblBurn.ForeColor = Color.Red
                     dbl6WurmpleBaseAttack = dbl6WurmpleBaseAttack / 2
                 End If
@@ -483,6 +512,7 @@ Public Class frmBossWurmple
             Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * RNGRenband / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -491,11 +521,12 @@ Public Class frmBossWurmple
                 MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
             ' In this player-first branch, the burn halves Wurmple's attack before its Tackle, so
             ' the drop counts this turn. In the Wurmple-first branches above, the Tackle uses the
             ' attack from before the burn.
-            If intBurnRate = 1 Then
+            If intBurnRate = 1 And lblBurn.ForeColor <> Color.Red Then
                 lblBurn.ForeColor = Color.Red
                 dbl6WurmpleBaseAttack = dbl6WurmpleBaseAttack / 2
             End If
@@ -503,6 +534,7 @@ Public Class frmBossWurmple
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -512,6 +544,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -521,6 +554,7 @@ Public Class frmBossWurmple
         If lblBurn.ForeColor = Color.Red Then
             Try
                 prgWurmple.Value = prgWurmple.Value - 2
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -529,6 +563,7 @@ Public Class frmBossWurmple
                 MessageBox.Show("Torchic Grew to Level 7", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -544,6 +579,7 @@ Public Class frmBossWurmple
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -553,6 +589,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -563,6 +600,7 @@ Public Class frmBossWurmple
             Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -571,6 +609,7 @@ Public Class frmBossWurmple
                 MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         Else
             ' Before String Shot has landed, Mudkip hits first whichever move Wurmple rolls. A
@@ -579,6 +618,7 @@ Public Class frmBossWurmple
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -587,10 +627,12 @@ Public Class frmBossWurmple
                     MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -600,11 +642,13 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -613,6 +657,7 @@ Public Class frmBossWurmple
                     MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
                 intSSUsedWorm = intSSUsedWorm + 1
                 MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -629,6 +674,7 @@ Public Class frmBossWurmple
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -638,12 +684,14 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
                 ' Water Gun multiplies by 1.5 only. With equal special stats, 5.52 × 1.5 = 8.28,
                 ' giving 7 damage at a roll of 85 and 8 at 100.
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -652,6 +700,7 @@ Public Class frmBossWurmple
                     MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -659,6 +708,7 @@ Public Class frmBossWurmple
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -667,12 +717,14 @@ Public Class frmBossWurmple
                     MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             End If
         Else
             Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * RNGRenband / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -681,11 +733,13 @@ Public Class frmBossWurmple
                 MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
             If RNGRSS = 1 Then
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -695,6 +749,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -714,6 +769,7 @@ Public Class frmBossWurmple
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -723,6 +779,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -731,6 +788,7 @@ Public Class frmBossWurmple
             Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -739,11 +797,13 @@ Public Class frmBossWurmple
                 MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         Else
             Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -752,11 +812,13 @@ Public Class frmBossWurmple
                 MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
             If RNGRSS = 1 Then
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -766,6 +828,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -785,6 +848,7 @@ Public Class frmBossWurmple
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -794,6 +858,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -853,6 +918,7 @@ Public Class frmBossWurmple
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -862,6 +928,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -881,6 +948,7 @@ Public Class frmBossWurmple
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -890,6 +958,7 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
@@ -901,6 +970,7 @@ Public Class frmBossWurmple
             Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 0.5 * RNGRenband / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 ' Heals half the damage dealt, capped at Maximum, because a Value above Maximum
                 ' would throw and the Catch would treat it as a knockout. The division is floating
                 ' point, so CInt rounds halves to even. For example, 3 damage on 10 health gives
@@ -916,12 +986,14 @@ Public Class frmBossWurmple
                 MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         Else
             If RNGRSS = 1 Then
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 0.5 * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     prgStarter.Value = Math.Min(prgStarter.Maximum, CInt(prgStarter.Value + intDamageToWurmple / 2))
                     MessageBox.Show("Treecko Used Absorb! Treecko Regained Health! It's Not Very Effective...", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -931,10 +1003,12 @@ Public Class frmBossWurmple
                     MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
                 Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -944,11 +1018,13 @@ Public Class frmBossWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 0.5 * RNGRenband / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     prgStarter.Value = Math.Min(prgStarter.Maximum, CInt(prgStarter.Value + intDamageToWurmple / 2))
                     MessageBox.Show("Treecko Used Absorb! Treecko Regained Health! It's Not Very Effective...", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -958,6 +1034,7 @@ Public Class frmBossWurmple
                     MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
                 intSSUsedWorm = intSSUsedWorm + 1
                 MessageBox.Show("Wurmple Used String Shot! Treecko's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

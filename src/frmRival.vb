@@ -98,8 +98,9 @@ Public Class frmRival
             ' ProgressBar.Value throws ArgumentOutOfRangeException when set below Minimum or above
             ' Maximum, and this Catch turns that into the faint. A hit larger than the remaining
             ' bar lands here, the bar is set to 0 and the win screen opens. A hit exactly equal to
-            ' the remaining bar leaves Value at 0 without throwing, so it never reaches the Catch.
+            ' the remaining bar leaves Value at 0 without throwing, so the next line throws for it.
             prgRival.Value -= intDamageFromYou                                                  'This Is The Players Turn.
+            If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
             MessageBox.Show("Tochic Used Scratch!", "Battle Box", _
     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
@@ -113,6 +114,7 @@ Public Class frmRival
             Me.Hide()
             frmWin.Show()
             frmGameOver.Hide()
+            Exit Sub
         End Try
         If int1Attack = 1 Then                                                                                                                                                  'The Foe Will Choose Between Tackle, Growl, Or Water Gun.
             ' Tackle uses 50 where Scratch and Pound use 40. With attack and defense both 10: 4.4
@@ -121,6 +123,7 @@ Public Class frmRival
             intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl7TorchicBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Used Tackle!", "Battle Box", _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -132,6 +135,7 @@ Public Class frmRival
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         ElseIf int1Attack = 2 Then
             intGrowlUsedGoon += 1
@@ -174,6 +178,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl7TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Used Water Gun! It's Super Effective!", "Battle Box", _
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -185,6 +190,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         End If
         ' Burn damage comes last in the turn, after both moves, and only while lblBurn is red.
@@ -192,9 +198,10 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Try
                 ' Value minus 2.75 is a Double that is rounded back to Integer, and the .25 part
                 ' always rounds down, so the burn takes 3 per turn: 15 - 2.75 = 12.25 becomes 12.
-                ' At 3 the result is 0.25, which becomes 0 without throwing. At 2 it is -0.75,
-                ' which becomes -1 and throws into the faint path.
+                ' At 3 the result is 0.25, which becomes 0 and is thrown into the faint path as
+                ' well. At 2 it is -0.75, which becomes -1 and throws.
                 prgRival.Value = prgRival.Value - 2.75
+                If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Was Hurt By It's Burn!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -206,6 +213,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmWin.Show()
                 frmGameOver.Hide()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -226,6 +234,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 intDamageFromYou = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl7MudkipBaseDefense) / 50 + 2) * int3Dmg / 100)
                 Try
                     prgStarter.Value -= intDamageFromYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Treecko Used Pound!", "Battle Box", _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -237,6 +246,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmGameOver.Show()
                     frmWin.Hide()
+                    Exit Sub
                 End Try
             ElseIf int1Attack = 2 Then
                 intLeerUsed += 1
@@ -276,6 +286,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 intDamageFromYou = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl7MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * int3Dmg / 100)
                 Try
                     prgStarter.Value -= intDamageFromYou
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     Try
                         ' The heal is half the damage, added as a Double and rounded back to
                         ' Integer with ties to even. For 5 damage the heal adds 2.5, so a bar at
@@ -299,6 +310,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmGameOver.Show()
                     frmWin.Hide()
+                    Exit Sub
                 End Try
             End If
             ' Mudkip's Growl table. The sixth use reaches 2.5, and every later use stays there.
@@ -369,6 +381,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl7TorchicBaseDefense) / 50 + 2) * int3Dmg / 100)
                 Try
                     prgStarter.Value -= intDamageFromEnemy
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Tackle!", "Battle Box", _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -380,6 +393,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmGameOver.Show()
                     frmWin.Hide()
+                    Exit Sub
                 End Try
             ElseIf int1Attack = 2 Then
                 intGrowlUsedGoon += 1
@@ -417,6 +431,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl7TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * int3Dmg / 100)
                 Try
                     prgStarter.Value -= intDamageFromEnemy
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Water Gun! It's Super Effective!", "Battle Box", _
         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -428,6 +443,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmGameOver.Show()
                     frmWin.Hide()
+                    Exit Sub
                 End Try
             End If
             ' Burn damage comes after the foe's move, so a burned Mudkip can still act before it
@@ -435,6 +451,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             If lblBurn.ForeColor = Color.Red Then
                 Try
                     prgRival.Value = prgRival.Value - 2.75
+                    If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Was Hurt By It's Burn!", "Battle Box", _
         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -446,6 +463,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmWin.Show()
                     frmGameOver.Hide()
+                    Exit Sub
                 End Try
             End If
         End If
@@ -466,6 +484,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         intDamageFromYou = CInt((((4.8 * dbl7TorchicBaseSpecialAttack * 40) / dbl6MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 0.5 * int3Dmg / 100)
         Try
             prgRival.Value -= intDamageFromYou
+            If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
             MessageBox.Show("Torchic Used Ember! It's Not Very Effective...", "Battle Box", _
     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
@@ -477,23 +496,25 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Hide()
             frmWin.Show()
             frmGameOver.Hide()
+            Exit Sub
         End Try
         ' intBurnRate is read here, not rolled, so the burn lands only when it already equals 1 as
         ' Ember is used.
-        If intBurnRate = 1 Then
+        If intBurnRate = 1 And lblBurn.ForeColor <> Color.Red Then
             ' The label's ForeColor holds the burn state. "Burned" starts white on the white form,
             ' so it is invisible. Turning it red both shows it and makes the end-of-turn check
             ' deal burn damage on every later Scratch, Ember or Growl turn.
             lblBurn.ForeColor = Color.Red
-            ' This halving runs on every Ember while intBurnRate is 1, so two such Embers leave a
-            ' quarter of the attack: 8 becomes 4, then 2. The Growl table in btnGrowl sets fixed
-            ' values, so a later Growl replaces the halved figure.
+            ' This halving runs only on the Ember that burns, so the attack is halved once: 8
+            ' becomes 4. The Growl table in btnGrowl sets fixed values, so a later Growl
+            ' replaces the halved figure.
             dbl6MudkipBaseAttack = dbl6MudkipBaseAttack / 2
         End If
         If int1Attack = 1 Then
             intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl7TorchicBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Used Tackle!", "Battle Box", _
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -505,6 +526,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         ElseIf int1Attack = 2 Then
             intGrowlUsedGoon += 1
@@ -541,6 +563,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl7TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Used Water Gun! It's Super Effective!", "Battle Box", _
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -552,11 +575,13 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         End If
         If lblBurn.ForeColor = Color.Red Then
             Try
                 prgRival.Value = prgRival.Value - 2.75
+                If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Was Hurt By It's Burn!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -568,6 +593,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmWin.Show()
                 frmGameOver.Hide()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -586,6 +612,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl7MudkipBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Treecko Used Pound!", "Battle Box", _
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -597,6 +624,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         ElseIf int1Attack = 2 Then
             intLeerUsed += 1
@@ -633,6 +661,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl7MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 Try
                     ' The foe's Absorb heals the rival bar by half the damage, rounded with ties
                     ' to even. It is clamped to Maximum by the inner Catch.
@@ -653,11 +682,13 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         End If
         intDamageFromYou = CInt((((4.8 * dbl7MudkipBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50 + 2) * int3Dmg / 100)
         Try
             prgRival.Value -= intDamageFromYou
+            If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
             MessageBox.Show("Mudkip Used Tackle!", "Battle Box", _
         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
@@ -669,6 +700,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Hide()
             frmWin.Show()
             frmGameOver.Hide()
+            Exit Sub
         End Try
     End Sub
 
@@ -685,6 +717,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl7MudkipBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Treecko Used Pound!", "Battle Box", _
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -696,6 +729,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         ElseIf int1Attack = 2 Then
             intLeerUsed += 1
@@ -732,6 +766,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl7MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 Try
                     prgRival.Value += intDamageFromEnemy / 2
                 Catch ex As Exception
@@ -750,6 +785,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         End If
         ' The × 0.5 goes with the "Not Very Effective" message. The smallest hit is 2 × 0.75 ×
@@ -757,6 +793,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         intDamageFromYou = CInt((((4.8 * dbl7MudkipBaseSpecialAttack * 40) / dbl6TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 0.5 * int3Dmg / 100)            'The Players Turn.
         Try
             prgRival.Value -= intDamageFromYou
+            If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
             MessageBox.Show("Mudkip Used Water Gun! It's Not Very Effective...", "Battle Box", _
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
@@ -768,6 +805,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Hide()
             frmWin.Show()
             frmGameOver.Hide()
+            Exit Sub
         End Try
     End Sub
 
@@ -785,6 +823,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         intDamageFromYou = CInt((((4.8 * dbl7TreeckoBaseAttack * 40) / dbl6TorchicBaseDefense) / 50 + 2) * int3Dmg / 100)
         Try
             prgRival.Value -= intDamageFromYou
+            If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
             MessageBox.Show("Treecko Used Pound!", "Battle Box", _
     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
@@ -796,11 +835,13 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Hide()
             frmWin.Show()
             frmGameOver.Hide()
+            Exit Sub
         End Try
         If int1Attack = 1 Then
             intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl7TreeckoBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Tochic Used Scratch!", "Battle Box", _
         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -812,6 +853,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         ElseIf int1Attack = 2 Then
             intGrowlUsedGoon += 1
@@ -849,6 +891,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl7TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", _
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -860,19 +903,21 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
-            ' Only the foe's Ember sets Treecko's burn. Each time it does with intBurnRate at 1,
-            ' Treecko's attack halves again.
-            If intBurnRate = 1 Then
+            ' Only the foe's Ember sets Treecko's burn. The first time it does with intBurnRate
+            ' at 1, Treecko's attack halves, and once only.
+            If intBurnRate = 1 And lblBurnYou.ForeColor <> Color.Red Then
                 lblBurnYou.ForeColor = Color.Red
                 dbl7TreeckoBaseAttack = dbl7TreeckoBaseAttack / 2
             End If
         End If
         If lblBurnYou.ForeColor = Color.Red Then
             Try
-                ' The same rounding as the foe's burn applies: each turn costs 3, and a bar at 2
-                ' or less throws into the faint path.
+                ' The same rounding as the foe's burn applies: each turn costs 3, and a bar at 3
+                ' or less goes into the faint path.
                 prgStarter.Value = prgStarter.Value - 2.75
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Treecko Was Hurt By It's Burn!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -884,6 +929,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -931,6 +977,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl7TreeckoBaseDefense) / 50 + 2) * int3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Tochic Used Scratch!", "Battle Box", _
         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -942,6 +989,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         ElseIf int1Attack = 2 Then
             intGrowlUsedGoon += 1
@@ -978,6 +1026,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl7TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * int3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", _
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -989,8 +1038,9 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
-            If intBurnRate = 1 Then
+            If intBurnRate = 1 And lblBurnYou.ForeColor <> Color.Red Then
                 lblBurnYou.ForeColor = Color.Red
                 dbl7TreeckoBaseAttack = dbl7TreeckoBaseAttack / 2
             End If
@@ -998,6 +1048,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         If lblBurnYou.ForeColor = Color.Red Then
             Try
                 prgStarter.Value = prgStarter.Value - 2.75
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Treecko Was Hurt By It's Burn!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -1009,6 +1060,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -1030,6 +1082,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         intDamageFromYou = CInt((((4.8 * dbl7TreeckoBaseSpecialAttack * 20) / dbl6TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 0.5 * int3Dmg / 100)
         Try
             prgRival.Value -= intDamageFromYou
+            If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
             Try
                 ' The heal is half of this turn's damage, rounded with ties to even. A 3-point hit
                 ' adds 1.5, and a 2-point hit adds 1. It is skipped when the hit above threw.
@@ -1051,11 +1104,13 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Hide()
             frmWin.Show()
             frmGameOver.Hide()
+            Exit Sub
         End Try
         If int1Attack = 1 Then
             intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl7TreeckoBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Tochic Used Scratch!", "Battle Box", _
         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -1067,6 +1122,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmWin.Hide()
                 frmGameOver.Show()
+                Exit Sub
             End Try
         ElseIf int1Attack = 2 Then
             intGrowlUsedGoon += 1
@@ -1103,6 +1159,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl7TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", _
                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -1114,8 +1171,9 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
-            If intBurnRate = 1 Then
+            If intBurnRate = 1 And lblBurnYou.ForeColor <> Color.Red Then
                 lblBurnYou.ForeColor = Color.Red
                 dbl7TreeckoBaseAttack = dbl7TreeckoBaseAttack / 2
             End If
@@ -1125,6 +1183,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         If lblBurnYou.ForeColor = Color.Red Then
             Try
                 prgStarter.Value = prgStarter.Value - 2.75
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Treecko Was Hurt By It's Burn!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -1136,6 +1195,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmGameOver.Show()
                 frmWin.Hide()
+                Exit Sub
             End Try
         End If
     End Sub

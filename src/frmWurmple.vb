@@ -94,17 +94,18 @@ Public Class frmWurmple
                 Try
                     ' This subtraction doubles as the faint test. Setting Value below Minimum (0)
                     ' throws ArgumentOutOfRangeException and sends control to the Catch. A result
-                    ' of exactly 0 is legal, stays in the Try and shows no faint message.
+                    ' of exactly 0 is legal for the bar, so the next line throws for it.
                     prgStarter.Value -= dblDamageToStarter
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
-                    ' Reached only when the damage would go below 0. The bar is pinned to 0 and
-                    ' the losing path runs.
+                    ' Reached when the damage takes the bar to 0 or below. The bar is pinned to 0
+                    ' and the losing path runs.
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     prgStarter.Value = 0
                     MessageBox.Show("Torchic Fainted!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    ' Hiding the form does not end the handler. Everything after End Try still
-                    ' runs in this click.
+                    ' Hiding the form does not end the handler, so Exit Sub below ends the turn
+                    ' here.
                     Me.Hide()
                     ' Every earlier battle form and the starter picker are hidden before the
                     ' game-over screen is shown. Hiding a form that is already hidden has no
@@ -112,6 +113,7 @@ Public Class frmWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
                 ' Scratch, with power 40 in the formula. Example: attack equal to defense gives
                 ' 4.4 × 40 / 50 = 3.52, plus 2 = 5.52. Scaled by the roll, that is 4.69 to 5.52,
@@ -119,6 +121,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -130,6 +133,7 @@ Public Class frmWurmple
                     ' The next battle is shown while this form stays alive, hidden. Its bars and
                     ' counters are not reset here.
                     frmRival.Show()
+                    Exit Sub
                 End Try
             Else
                 ' String Shot deals no damage. Its only effect is this counter, which every
@@ -140,6 +144,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -148,15 +153,17 @@ Public Class frmWurmple
                     MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             End If
         Else
-            ' Counter at 0: Torchic moves before Wurmple. If Torchic's hit takes Wurmple below 0,
-            ' Wurmple's action below still runs.
+            ' Counter at 0: Torchic moves before Wurmple. If Torchic's hit makes Wurmple faint,
+            ' the turn ends there.
             If intSSUsedWorm = 0 Then
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -165,11 +172,13 @@ Public Class frmWurmple
                     MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
                 If intHit = 1 Then
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -179,6 +188,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
@@ -191,6 +201,7 @@ Public Class frmWurmple
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -200,6 +211,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     ' The counter keeps rising past 4. Every test treats 4 and above alike, so the
@@ -210,6 +222,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -218,6 +231,7 @@ Public Class frmWurmple
                     MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             End If
         End If
@@ -227,9 +241,10 @@ Public Class frmWurmple
         ' clears it.
         If lblBurn.ForeColor = Color.Red Then
             Try
-                ' Follows the same faint rule as the attacks. Only a result below 0 throws and
-                ' sends control to the Catch.
+                ' Follows the same faint rule as the attacks. A result of 0 or below sends
+                ' control to the Catch.
                 prgWurmple.Value -= 2
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -238,6 +253,7 @@ Public Class frmWurmple
                 MessageBox.Show("Torchic Grew to Level 7", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -262,6 +278,7 @@ Public Class frmWurmple
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -271,6 +288,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
@@ -281,6 +299,7 @@ Public Class frmWurmple
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -290,6 +309,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
@@ -428,6 +448,7 @@ Public Class frmWurmple
                         Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
                             prgStarter.Value -= dblDamageToStarter
+                            If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -437,6 +458,7 @@ Public Class frmWurmple
                             frmStarter.Hide()
                             frmGameOver.Show()
                             frmZigzagoon.Hide()
+                            Exit Sub
                         End Try
                     Else
                         intSSUsedWorm += 1
@@ -447,6 +469,7 @@ Public Class frmWurmple
                         Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
                             prgStarter.Value -= dblDamageToStarter
+                            If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -456,6 +479,7 @@ Public Class frmWurmple
                             frmStarter.Hide()
                             frmGameOver.Show()
                             frmZigzagoon.Hide()
+                            Exit Sub
                         End Try
                     Else
                         intSSUsedWorm += 1
@@ -469,6 +493,7 @@ Public Class frmWurmple
                         Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
                             prgStarter.Value -= dblDamageToStarter
+                            If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -478,6 +503,7 @@ Public Class frmWurmple
                             frmStarter.Hide()
                             frmGameOver.Show()
                             frmZigzagoon.Hide()
+                            Exit Sub
                         End Try
                     Else
                         intSSUsedWorm += 1
@@ -488,6 +514,7 @@ Public Class frmWurmple
                         Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
                             prgStarter.Value -= dblDamageToStarter
+                            If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -497,6 +524,7 @@ Public Class frmWurmple
                             frmStarter.Hide()
                             frmGameOver.Show()
                             frmZigzagoon.Hide()
+                            Exit Sub
                         End Try
                     Else
                         intSSUsedWorm += 1
@@ -568,6 +596,7 @@ Public Class frmWurmple
         If lblBurn.ForeColor = Color.Red Then
             Try
                 prgWurmple.Value -= 2
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -576,6 +605,7 @@ Public Class frmWurmple
                 MessageBox.Show("Torchic Grew to Level 7", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -593,6 +623,7 @@ Public Class frmWurmple
                 Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
                     prgStarter.Value -= dblDamageToStarter
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -602,6 +633,7 @@ Public Class frmWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
                 ' Ember uses special stats and power 40, then multiplies by 1.5 and by 2. The
                 ' factor 2 is paired with the "Super Effective" message. Example: special attack
@@ -612,6 +644,7 @@ Public Class frmWurmple
                 tmrEmberAnimate.Enabled = False
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -620,12 +653,12 @@ Public Class frmWurmple
                     MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
                 ' Setting the flag and halving the attack go together. The halving acts on the
-                ' current value, so it stacks with any Growl stage already applied. Each Ember
-                ' that passes this check halves again, and a later Growl replaces the result with
-                ' a table value.
-                If intBurnRate = 1 Then
+                ' current value, so it stacks with any Growl stage already applied. Only the Ember
+                ' that burns halves it, and a later Growl replaces the result with a table value.
+                If intBurnRate = 1 And lblBurn.ForeColor <> Color.Red Then
                     lblBurn.ForeColor = Color.Red
                     dbl3WurmpleBaseAttack /= 2
                 End If
@@ -636,6 +669,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -644,8 +678,9 @@ Public Class frmWurmple
                     MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
-                If intBurnRate = 1 Then
+                If intBurnRate = 1 And lblBurn.ForeColor <> Color.Red Then
                     lblBurn.ForeColor = Color.Red
                     dbl3WurmpleBaseAttack /= 2
                 End If
@@ -657,6 +692,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -665,8 +701,9 @@ Public Class frmWurmple
                     MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
-                If intBurnRate = 1 Then
+                If intBurnRate = 1 And lblBurn.ForeColor <> Color.Red Then
                     lblBurn.ForeColor = Color.Red
                     dbl3WurmpleBaseAttack /= 2
                 End If
@@ -676,6 +713,7 @@ Public Class frmWurmple
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -685,6 +723,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
@@ -696,6 +735,7 @@ Public Class frmWurmple
                         Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
                             prgStarter.Value -= dblDamageToStarter
+                            If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -705,10 +745,12 @@ Public Class frmWurmple
                             frmStarter.Hide()
                             frmGameOver.Show()
                             frmZigzagoon.Hide()
+                            Exit Sub
                         End Try
                         Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
                         Try
                             prgWurmple.Value -= dblDamageToWorm
+                            If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -717,8 +759,9 @@ Public Class frmWurmple
                             MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Me.Hide()
                             frmRival.Show()
+                            Exit Sub
                         End Try
-                        If intBurnRate = 1 Then
+                        If intBurnRate = 1 And lblBurn.ForeColor <> Color.Red Then
                             lblBurn.ForeColor = Color.Red
                             dbl3WurmpleBaseAttack /= 2
                         End If
@@ -728,6 +771,7 @@ Public Class frmWurmple
                         Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
                         Try
                             prgWurmple.Value -= dblDamageToWorm
+                            If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -736,8 +780,9 @@ Public Class frmWurmple
                             MessageBox.Show("Torchic Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Me.Hide()
                             frmRival.Show()
+                            Exit Sub
                         End Try
-                        If intBurnRate = 1 Then
+                        If intBurnRate = 1 And lblBurn.ForeColor <> Color.Red Then
                             lblBurn.ForeColor = Color.Red
                             dbl3WurmpleBaseAttack /= 2
                         End If
@@ -748,6 +793,7 @@ Public Class frmWurmple
         If lblBurn.ForeColor = Color.Red Then
             Try
                 prgWurmple.Value -= 2
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Wurmple Was Hurt By It's Burn!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -756,6 +802,7 @@ Public Class frmWurmple
                 MessageBox.Show("Torchic Grew to Level 7", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         End If
     End Sub
@@ -774,6 +821,7 @@ Public Class frmWurmple
                 Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
                     prgStarter.Value -= dblDamageToStarter
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -783,6 +831,7 @@ Public Class frmWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm += 1
@@ -793,6 +842,7 @@ Public Class frmWurmple
             Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
             Try
                 prgWurmple.Value -= dblDamageToWorm
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -801,6 +851,7 @@ Public Class frmWurmple
                 MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         Else
             ' Counter at 0: Mudkip attacks first in both the Tackle and String Shot outcomes.
@@ -809,6 +860,7 @@ Public Class frmWurmple
                     Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                     Try
                         prgWurmple.Value -= dblDamageToWorm
+                        If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -817,10 +869,12 @@ Public Class frmWurmple
                         MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Me.Hide()
                         frmRival.Show()
+                        Exit Sub
                     End Try
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -830,6 +884,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     ' Mudkip's hit lands before String Shot raises the counter, so the order
@@ -837,6 +892,7 @@ Public Class frmWurmple
                     Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                     Try
                         prgWurmple.Value -= dblDamageToWorm
+                        If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -845,6 +901,7 @@ Public Class frmWurmple
                         MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Me.Hide()
                         frmRival.Show()
+                        Exit Sub
                     End Try
                     intSSUsedWorm += 1
                     MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -855,6 +912,7 @@ Public Class frmWurmple
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -864,6 +922,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
@@ -872,6 +931,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -880,6 +940,7 @@ Public Class frmWurmple
                     MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             End If
         End If
@@ -899,6 +960,7 @@ Public Class frmWurmple
                 Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
                     prgStarter.Value -= dblDamageToStarter
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -908,6 +970,7 @@ Public Class frmWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
                 ' Water Gun multiplies by 1.5. Example: special attack equal to special defense
                 ' gives 5.52 × 1.5 = 8.28. A roll of 100 gives 8.28, stored as 8. A roll of 85
@@ -915,6 +978,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -923,6 +987,7 @@ Public Class frmWurmple
                     MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm += 1
@@ -930,6 +995,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -938,6 +1004,7 @@ Public Class frmWurmple
                     MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             End If
         Else
@@ -946,6 +1013,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -954,12 +1022,14 @@ Public Class frmWurmple
                     MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
                 ' Wurmple's reply uses the same formula as in Tackle, against Mudkip's defense.
                 If intHit = 1 Then
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -969,6 +1039,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
@@ -980,6 +1051,7 @@ Public Class frmWurmple
                         Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
                             prgStarter.Value -= dblDamageToStarter
+                            If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -989,10 +1061,12 @@ Public Class frmWurmple
                             frmStarter.Hide()
                             frmGameOver.Show()
                             frmZigzagoon.Hide()
+                            Exit Sub
                         End Try
                         Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                         Try
                             prgWurmple.Value -= dblDamageToWorm
+                            If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1001,6 +1075,7 @@ Public Class frmWurmple
                             MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Me.Hide()
                             frmRival.Show()
+                            Exit Sub
                         End Try
                     Else
                         intSSUsedWorm += 1
@@ -1008,6 +1083,7 @@ Public Class frmWurmple
                         Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                         Try
                             prgWurmple.Value -= dblDamageToWorm
+                            If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1016,6 +1092,7 @@ Public Class frmWurmple
                             MessageBox.Show("Mudkip Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Me.Hide()
                             frmRival.Show()
+                            Exit Sub
                         End Try
                     End If
                 End If
@@ -1037,6 +1114,7 @@ Public Class frmWurmple
                 Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
                     prgStarter.Value -= dblDamageToStarter
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1046,6 +1124,7 @@ Public Class frmWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm += 1
@@ -1057,6 +1136,7 @@ Public Class frmWurmple
             Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
             Try
                 prgWurmple.Value -= dblDamageToWorm
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
                 MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1065,6 +1145,7 @@ Public Class frmWurmple
                 MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         Else
             ' Counter 0 or 1: Pound lands before Wurmple's action.
@@ -1072,6 +1153,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1080,11 +1162,13 @@ Public Class frmWurmple
                     MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
                 If intHit = 1 Then
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1094,17 +1178,19 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
                     MessageBox.Show("Wurmple Used String Shot! Treecko's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Else
-                If intSSUsedWorm >= 2 And intSSUsedWorm < 4 Then
+                If intHit = 1 Then
                     If intHit = 1 Then
                         Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
                             prgStarter.Value -= dblDamageToStarter
+                            If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1114,6 +1200,7 @@ Public Class frmWurmple
                             frmStarter.Hide()
                             frmGameOver.Show()
                             frmZigzagoon.Hide()
+                            Exit Sub
                         End Try
                     End If
                 Else
@@ -1124,6 +1211,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1132,6 +1220,7 @@ Public Class frmWurmple
                     MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             End If
         End If
@@ -1152,6 +1241,7 @@ Public Class frmWurmple
                 Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
                     prgStarter.Value -= dblDamageToStarter
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1161,6 +1251,7 @@ Public Class frmWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm += 1
@@ -1221,6 +1312,7 @@ Public Class frmWurmple
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1230,6 +1322,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
@@ -1240,6 +1333,7 @@ Public Class frmWurmple
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1249,6 +1343,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
@@ -1293,6 +1388,7 @@ Public Class frmWurmple
                 Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
                     prgStarter.Value -= dblDamageToStarter
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1302,6 +1398,7 @@ Public Class frmWurmple
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmZigzagoon.Hide()
+                    Exit Sub
                 End Try
             Else
                 intSSUsedWorm += 1
@@ -1314,6 +1411,7 @@ Public Class frmWurmple
             Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
             Try
                 prgWurmple.Value -= dblDamageToWorm
+                If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 ' The heal has its own Try, so going over Maximum is handled here. The outer Catch
                 ' then still means only that Wurmple went below 0. If that outer subtraction
                 ' throws, the heal is skipped.
@@ -1335,6 +1433,7 @@ Public Class frmWurmple
                 MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Hide()
                 frmRival.Show()
+                Exit Sub
             End Try
         Else
             ' Counter 0 or 1: Absorb lands and heals before Wurmple's action. A Tackle this turn
@@ -1344,6 +1443,7 @@ Public Class frmWurmple
                     Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
                     Try
                         prgWurmple.Value -= dblDamageToWorm
+                        If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         Try
                             prgStarter.Value += dblDamageToWorm / 2
                         Catch ex As Exception
@@ -1357,10 +1457,12 @@ Public Class frmWurmple
                         MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Me.Hide()
                         frmRival.Show()
+                        Exit Sub
                     End Try
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1370,6 +1472,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     ' String Shot comes after Absorb, so the faster order only changes from the
@@ -1377,6 +1480,7 @@ Public Class frmWurmple
                     Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
                     Try
                         prgWurmple.Value -= dblDamageToWorm
+                        If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         Try
                             prgStarter.Value += dblDamageToWorm / 2
                         Catch ex As Exception
@@ -1390,6 +1494,7 @@ Public Class frmWurmple
                         MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Me.Hide()
                         frmRival.Show()
+                        Exit Sub
                     End Try
                     intSSUsedWorm += 1
                     MessageBox.Show("Wurmple Used String Shot! Treecko's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1400,6 +1505,7 @@ Public Class frmWurmple
                     Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
                         prgStarter.Value -= dblDamageToStarter
+                        If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1409,6 +1515,7 @@ Public Class frmWurmple
                         frmStarter.Hide()
                         frmGameOver.Show()
                         frmZigzagoon.Hide()
+                        Exit Sub
                     End Try
                 Else
                     intSSUsedWorm += 1
@@ -1417,6 +1524,7 @@ Public Class frmWurmple
                 Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
                 Try
                     prgWurmple.Value -= dblDamageToWorm
+                    If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     Try
                         prgStarter.Value += dblDamageToWorm / 2
                     Catch ex As Exception
@@ -1430,6 +1538,7 @@ Public Class frmWurmple
                     MessageBox.Show("Treecko Leveled Up To Level 7!", "Level Up", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Me.Hide()
                     frmRival.Show()
+                    Exit Sub
                 End Try
             End If
         End If

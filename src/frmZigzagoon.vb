@@ -1,7 +1,7 @@
 ''' <summary>
 ''' This is the battle against a wild Zigzagoon. Each click is one turn: the starter's move and one
 ''' random reply, either Tackle or Growl. Win and loss are both detected through the health bars
-''' throwing on underflow.
+''' throwing on underflow, or on a hit that empties them.
 ''' </summary>
 Public Class frmZigzagoon
     Private Sub frmZigzagoon_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -79,9 +79,10 @@ Public Class frmZigzagoon
                 Try
                     ' ProgressBar.Value throws ArgumentOutOfRangeException when set below Minimum,
                     ' so the catch block is how a faint is detected. A hit that lands exactly on 0
-                    ' does not throw, so the starter only faints on a hit that would take it below
-                    ' zero.
+                    ' does not throw by itself, so the next line throws for it: the starter faints
+                    ' on any hit that empties the bar.
                     prgStarter.Value -= intAttack1
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
 
                     MessageBox.Show("Zigzagoon Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -101,6 +102,7 @@ Public Class frmZigzagoon
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmWurmple.Hide()
+                    Exit Sub
                 End Try
             Else
                 ' The counter is shared by every handler on this form, so Growl stages build up
@@ -141,6 +143,7 @@ Public Class frmZigzagoon
 
                 Try
                     prgStarter.Value -= intAttack1
+                    If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
 
                     MessageBox.Show("Zigzagoon Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -155,6 +158,7 @@ Public Class frmZigzagoon
                     frmStarter.Hide()
                     frmGameOver.Show()
                     frmWurmple.Hide()
+                    Exit Sub
                 End Try
             Else
                 intGrowlUsedGoon += 1
@@ -289,6 +293,7 @@ Public Class frmZigzagoon
 
             Try
                 prgStarter.Value -= intAttack1
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
 
                 MessageBox.Show("Zigzagoon Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -303,6 +308,7 @@ Public Class frmZigzagoon
                 frmStarter.Hide()
                 frmGameOver.Show()
                 frmWurmple.Hide()
+                Exit Sub
             End Try
         Else
             intGrowlUsedGoon += 1
@@ -353,6 +359,7 @@ Public Class frmZigzagoon
 
             Try
                 prgStarter.Value -= intAttack1
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
 
                 MessageBox.Show("Zigzagoon Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch Ex As Exception
@@ -367,6 +374,7 @@ Public Class frmZigzagoon
                 frmStarter.Hide()
                 frmGameOver.Show()
                 frmWurmple.Hide()
+                Exit Sub
             End Try
         Else
             intGrowlUsedGoon += 1
@@ -399,9 +407,10 @@ Public Class frmZigzagoon
         intAttack2 = ((((4 * dbl5TorchicBaseAttack * 40) / dbl5ZigzagoonBaseDefense) / 50) + 2) * intAccuracy2 / 100
 
         Try
-            ' The same underflow rule applies to the opponent's bar: only a hit past zero counts
-            ' as the win.
+            ' The same rule applies to the opponent's bar: a hit to zero or past it counts as the
+            ' win.
             prgZigzagoonHP.Value -= intAttack2
+            If prgZigzagoonHP.Value = 0 Then Throw New ArgumentOutOfRangeException()
 
             MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
@@ -431,6 +440,7 @@ Public Class frmZigzagoon
                 frmWurmple.Show()
                 Me.Hide()
             End If
+            Exit Sub
         End Try
     End Sub
 
@@ -454,6 +464,7 @@ Public Class frmZigzagoon
 
             Try
                 prgStarter.Value -= intAttack1
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
 
                 MessageBox.Show("Zigzagoon Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -468,6 +479,7 @@ Public Class frmZigzagoon
                 frmStarter.Hide()
                 frmGameOver.Show()
                 frmWurmple.Hide()
+                Exit Sub
             End Try
         Else
             intGrowlUsedGoon += 1
@@ -500,6 +512,7 @@ Public Class frmZigzagoon
 
         Try
             prgZigzagoonHP.Value -= intAttack2
+            If prgZigzagoonHP.Value = 0 Then Throw New ArgumentOutOfRangeException()
 
             MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
@@ -526,6 +539,7 @@ Public Class frmZigzagoon
                 frmWurmple.Show()
                 Me.Hide()
             End If
+            Exit Sub
         End Try
     End Sub
 
@@ -549,6 +563,7 @@ Public Class frmZigzagoon
 
         Try
             prgZigzagoonHP.Value -= intAttack2
+            If prgZigzagoonHP.Value = 0 Then Throw New ArgumentOutOfRangeException()
 
             MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
@@ -575,6 +590,7 @@ Public Class frmZigzagoon
                 frmWurmple.Show()
                 Me.Hide()
             End If
+            Exit Sub
         End Try
 
         If intRNG1 = 1 Then
@@ -582,6 +598,7 @@ Public Class frmZigzagoon
 
             Try
                 prgStarter.Value -= intAttack1
+                If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
 
                 MessageBox.Show("Zigzagoon Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch Ex As Exception
@@ -596,6 +613,7 @@ Public Class frmZigzagoon
                 frmStarter.Hide()
                 frmGameOver.Show()
                 frmWurmple.Hide()
+                Exit Sub
             End Try
         Else
             intGrowlUsedGoon += 1

@@ -8,11 +8,12 @@ Public Class BattleTests
         Fresh()
     End Sub
 
+    ''' <summary>Zigzagoon answers every turn but the one it faints in, where it moves second to Treecko.</summary>
     <Theory>
-    <InlineData(1, "btnPound", 1, "frmWurmple")>
-    <InlineData(2, "btnTackle", 3, "frmBossWurmple")>
-    <InlineData(3, "btnScratch", 2, "frmWurmple")>
-    Public Sub BeatingZigzagoonLeadsToWurmpleOrTheBoss(starter As Integer, move As String, boss As Integer, nextBattle As String)
+    <InlineData(1, "btnPound", 1, "frmWurmple", 4)>
+    <InlineData(2, "btnTackle", 3, "frmBossWurmple", 3)>
+    <InlineData(3, "btnScratch", 2, "frmWurmple", 4)>
+    Public Sub BeatingZigzagoonLeadsToWurmpleOrTheBoss(starter As Integer, move As String, boss As Integer, nextBattle As String, tackles As Integer)
         intStarter = starter
         intBoss = boss
         dbl5ZigzagoonBaseAttack = 0
@@ -21,26 +22,31 @@ Public Class BattleTests
                 Assert.Equal({nextBattle}, Showing())
                 Assert.Equal(0, Forms.frmZigzagoon.prgZigzagoonHP.Value)
             End Sub)
-        Assert.True(Boxes.Where(Function(text) text = "Zigzagoon Used Tackle!").Count() > 3)
+        Assert.Equal(tackles, Boxes.Where(Function(text) text = "Zigzagoon Used Tackle!").Count())
         Assert.Single(Boxes, "Zigzagoon Fainted!")
     End Sub
 
-    <Fact>
-    Public Sub FaintingToZigzagoonShowsGameOver()
-        intStarter = 1
+    ''' <summary>A starter that faints before its move does not make it.</summary>
+    <Theory>
+    <InlineData(1, "btnPound", "Treecko Used Pound!|Zigzagoon Used Tackle!|Treecko Fainted!")>
+    <InlineData(2, "btnTackle", "Zigzagoon Used Tackle!|Mudkip Fainted!")>
+    <InlineData(3, "btnScratch", "Zigzagoon Used Tackle!|Torchic Fainted!")>
+    Public Sub FaintingToZigzagoonShowsGameOver(starter As Integer, move As String, boxesShown As String)
+        intStarter = starter
         dbl5ZigzagoonBaseAttack = 100
         Run(Sub()
-                Battle("frmZigzagoon", "btnPound")
+                Battle("frmZigzagoon", move)
                 Assert.Equal({"frmGameOver"}, Showing())
             End Sub)
-        Assert.Equal({"Treecko Used Pound!", "Zigzagoon Used Tackle!", "Treecko Fainted!"}, Boxes)
+        Assert.Equal(boxesShown.Split("|"c), Boxes)
     End Sub
 
+    ''' <summary>The fainted Wurmple does not move again: the rival's greeting is the last box.</summary>
     <Theory>
-    <InlineData(1, "btnPound")>
-    <InlineData(2, "btnWaterGun")>
-    <InlineData(3, "btnScratch")>
-    Public Sub BeatingWurmpleLeadsToTheRival(starter As Integer, move As String)
+    <InlineData(1, "btnPound", "Treecko")>
+    <InlineData(2, "btnWaterGun", "Mudkip")>
+    <InlineData(3, "btnScratch", "Torchic")>
+    Public Sub BeatingWurmpleLeadsToTheRival(starter As Integer, move As String, name As String)
         intStarter = starter
         dbl3WurmpleBaseAttack = 0
         Run(Sub()
@@ -48,6 +54,7 @@ Public Class BattleTests
                 Assert.Equal({"frmRival"}, Showing())
             End Sub)
         Assert.Contains("Wurmple Fainted!", Boxes)
+        Assert.Equal("Rival Wants to Battle! Go " & name & "!", Boxes.Last())
     End Sub
 
     <Fact>
@@ -69,10 +76,10 @@ Public Class BattleTests
                 Battle("frmBossWurmple", "btnScratch")
                 Assert.Equal({"frmRival"}, Showing())
             End Sub)
-        Assert.Contains("Wurmple Fainted!", Boxes)
+        Assert.Equal({"Wurmple Fainted!", "Torchic Leveled Up To Level 7!", "Rival Wants to Battle! Go Torchic!"}, Boxes.Skip(Boxes.Count - 3))
     End Sub
 
-    ''' <summary>The foe still moves in the turn it faints, so the player's bar must be left whole.</summary>
+    ''' <summary>The fainted foe ends the turn; the player's bar is left whole.</summary>
     <Theory>
     <InlineData(1, "btnPound", "Torchic Fainted!")>
     <InlineData(1, "btnAbsorb", "Torchic Fainted!")>
@@ -91,6 +98,7 @@ Public Class BattleTests
                 Assert.True(Forms.frmRival.prgStarter.Value > 0)
             End Sub)
         Assert.Single(Boxes, fainted)
+        Assert.Equal(fainted, Boxes.Last())
     End Sub
 
     <Fact>

@@ -29,6 +29,7 @@ Public Class RuleTests
                 Battle("frmWurmple", "btnTackle", 1)
                 Assert.Equal({"Mudkip Used Tackle!", "Wurmple Used String Shot! Mudkip's Speed Sharply Fell!"}, Boxes)
                 Dice.Move = 1
+                Forms.frmWurmple.prgWurmple.Value = 18
                 Battle("frmWurmple", "btnTackle", 1)
             End Sub)
         Assert.Equal(1, intSSUsedWorm)
@@ -42,6 +43,7 @@ Public Class RuleTests
     <InlineData("frmWurmple", 1, "btnLeer", 4, 2, "Wurmple Used String Shot! Treecko's Speed Cannot Fall Any Lower!", "Treecko Used Leer! Foe Wurmple's Defense Fell!")>
     <InlineData("frmWurmple", 3, "btnScratch", 4, 2, "Wurmple Used String Shot! Torchic's Speed Cannot Fall Any Lower!", "Torchic Used Scratch!")>
     <InlineData("frmWurmple", 3, "btnEmber", 4, 1, "Wurmple Used Tackle!", "Torchic Used Ember! It's Super Effective!")>
+    <InlineData("frmWurmple", 1, "btnPound", 4, 1, "Wurmple Used Tackle!", "Treecko Used Pound!")>
     <InlineData("frmBossWurmple", 1, "btnLeer", 0, 1, "Treecko Used Leer! Foe Wurmple's Defense Fell!", "Wurmple Used Tackle!")>
     <InlineData("frmBossWurmple", 1, "btnLeer", 2, 2, "Wurmple Used String Shot! Treecko's Speed Sharply Fell!", "Treecko Used Leer! Foe Wurmple's Defense Fell!")>
     Public Sub EachPressIsAWholeTurn(form As String, starter As Integer, move As String, counter As Integer, wurmpleMove As Integer, first As String, second As String)
@@ -96,18 +98,31 @@ Public Class RuleTests
         Assert.DoesNotContain("Wurmple Fainted!", Boxes)
     End Sub
 
-    <Fact>
-    Public Sub OnlyAHitBelowZeroFaints()
-        intStarter = 1
+    ''' <summary>A hit or a burn that leaves exactly 0 faints, as one past 0 does.</summary>
+    <Theory>
+    <InlineData("frmZigzagoon", 1, "btnPound", "prgZigzagoonHP", 4, "frmWurmple")>
+    <InlineData("frmBossWurmple", 3, "btnScratch", "prgWurmple", 6, "frmRival")>
+    <InlineData("frmRival", 3, "btnEmber", "prgRival", 7, "frmWin")>
+    Public Sub AHitOrBurnToZeroFaints(form As String, starter As Integer, move As String, bar As String, health As Integer, nextScreen As String)
+        intStarter = starter
+        intBurnRate = 1
         Run(Sub()
-                Forms.frmZigzagoon.Show()
-                Forms.frmZigzagoon.prgZigzagoonHP.Value = 4
-                Battle("frmZigzagoon", "btnPound", 1)
-                Assert.Equal(0, Forms.frmZigzagoon.prgZigzagoonHP.Value)
-                Assert.Equal({"frmZigzagoon"}, Showing())
-                Battle("frmZigzagoon", "btnPound", 1)
-                Assert.Equal({"frmWurmple"}, Showing())
+                Screen(form).Show()
+                CType(Screen(form).Controls(bar), ProgressBar).Value = health
+                Battle(form, move, 1)
+                Assert.Equal({nextScreen}, Showing())
             End Sub)
+    End Sub
+
+    ''' <summary>The rival Torchic's first Growl takes the first stage, whichever of Treecko's moves it answers.</summary>
+    <Theory>
+    <InlineData("btnPound")>
+    <InlineData("btnAbsorb")>
+    Public Sub TheRivalsFirstGrowlTakesTheFirstStage(move As String)
+        intStarter = 1
+        Dice.Move = 2
+        Run(Sub() Battle("frmRival", move, 1))
+        Assert.Equal(7.26, dbl7TreeckoBaseAttack)
     End Sub
 
     ''' <summary>Mudkip's Tackle reads the rival's Defense, so Growl on the rival's Attack leaves it as it was.</summary>

@@ -4,7 +4,7 @@ Public Class frmRival
     ''' Sets up the battle for the chosen starter: sprites, title, bar sizes, which moves are
     ''' visible and the stat-drop counters. It then announces the battle.
     ''' </summary>
-    Private Sub Form7_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRival_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If intStarter = 1 Then                                                                               'If You Chose Treecko It Will Change Everything To Be Based Around The Pokemon 
             picYou.Image = My.Resources.Treecko_back                                                         'Treecko.
             picRival.Image = My.Resources.Torchic
@@ -85,15 +85,15 @@ Public Class frmRival
         Dim intDamageFromYou As Integer
         ' Random.Next excludes its upper bound, so the roll is 85 to 100. The foe's move choice
         ' below is 1 to 3, giving each of its three moves an equal chance.
-        Dim int3Dmg As Integer = RNG.Next(85, 101)
-        Dim int1Attack As Integer = RNG.Next(1, 4)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intEnemyMove As Integer = RNG.Next(1, 4)
         ' The foe gets its own roll, so the two sides' damage varies independently.
-        Dim intEnemy3Dmg As Integer = RNG.Next(85, 101)
+        Dim intMultiplierEnemy As Integer = RNG.Next(85, 101)
         ' Damage is ((4.8 × attack × 40 ÷ defense) ÷ 50 + 2) × roll ÷ 100, rounded by CInt to the
         ' nearest integer with ties to even. With attack and defense both 10: 1920 ÷ 10 = 192, ÷
         ' 50 = 3.84, + 2 = 5.84. Roll 100 gives 6, and roll 85 gives 4.964, so 5. The + 2 keeps a
         ' plain hit at 2 or more, since 2 × 0.85 = 1.7 rounds to 2.
-        intDamageFromYou = CInt((((4.8 * dbl7TorchicBaseAttack * 40) / dbl6MudkipBaseDefense) / 50 + 2) * int3Dmg / 100)
+        intDamageFromYou = CInt((((4.8 * dbl7TorchicBaseAttack * 40) / dbl6MudkipBaseDefense) / 50 + 2) * intMultiplierYou / 100)
         Try
             ' ProgressBar.Value throws ArgumentOutOfRangeException when set below Minimum or above
             ' Maximum, and this Catch turns that into the faint. A hit larger than the remaining
@@ -116,11 +116,11 @@ Public Class frmRival
             frmGameOver.Hide()
             Exit Sub
         End Try
-        If int1Attack = 1 Then                                                                                                                                                  'The Foe Will Choose Between Tackle, Growl, Or Water Gun.
+        If intEnemyMove = 1 Then                                                                                                                                                  'The Foe Will Choose Between Tackle, Growl, Or Water Gun.
             ' Tackle uses 50 where Scratch and Pound use 40. With attack and defense both 10: 4.4
             ' × 10 × 50 ÷ 10 = 220, ÷ 50 = 4.4, + 2 = 6.4. Roll 100 gives 6 and roll 85 gives
             ' 5.44, so 5.
-            intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl7TorchicBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
+            intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl7TorchicBaseDefense) / 50 + 2) * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -137,7 +137,7 @@ Public Class frmRival
                 frmWin.Hide()
                 Exit Sub
             End Try
-        ElseIf int1Attack = 2 Then
+        ElseIf intEnemyMove = 2 Then
             intGrowlUsedGoon += 1
             If intGrowlUsedGoon = 1 Then
                 ' Each Growl sets the next fixed value from this table instead of scaling the
@@ -175,7 +175,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ' The × 2 goes with the "Super Effective" message. With special attack and special
             ' defense both 10: 4.4 × 10 × 40 ÷ 10 = 176, ÷ 50 = 3.52, + 2 = 5.52, × 1.5 × 2 =
             ' 16.56. Roll 100 gives 17 and roll 85 gives 14, against a Torchic bar of 21.
-            intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl7TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
+            intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl7TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -226,12 +226,12 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Private Sub btnGrowl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrowl.Click
         ' The counter rises before any branch, so the first press selects table entry 1.
         intGrowlUsedYou += 1
-        Dim int1Attack As Integer = RNG.Next(1, 4)
-        Dim int3Dmg As Integer = RNG.Next(85, 101)
+        Dim intEnemyMove As Integer = RNG.Next(1, 4)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
         If intStarter = 2 Then
-            If int1Attack = 1 Then                                                                               'If The Player Chose Mudkip, Growl Would Drop Treecko's
+            If intEnemyMove = 1 Then                                                                               'If The Player Chose Mudkip, Growl Would Drop Treecko's
                 Dim intDamageFromYou As Integer                                                                  'Attack.
-                intDamageFromYou = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl7MudkipBaseDefense) / 50 + 2) * int3Dmg / 100)
+                intDamageFromYou = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl7MudkipBaseDefense) / 50 + 2) * intMultiplierYou / 100)
                 Try
                     prgStarter.Value -= intDamageFromYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -248,7 +248,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     frmWin.Hide()
                     Exit Sub
                 End Try
-            ElseIf int1Attack = 2 Then
+            ElseIf intEnemyMove = 2 Then
                 intLeerUsed += 1
                 If intLeerUsed = 1 Then
                     ' Leer sets fixed defense values from this table. The sixth use reaches 3, and
@@ -283,7 +283,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Else
                 Dim intDamageFromYou As Integer
-                intDamageFromYou = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl7MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * int3Dmg / 100)
+                intDamageFromYou = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl7MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intMultiplierYou / 100)
                 Try
                     prgStarter.Value -= intDamageFromYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -376,9 +376,9 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             ' The foe reply comes after the Growl, so Tackle here already uses the lowered attack.
-            If int1Attack = 1 Then
+            If intEnemyMove = 1 Then
                 Dim intDamageFromEnemy As Integer
-                intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl7TorchicBaseDefense) / 50 + 2) * int3Dmg / 100)
+                intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl7TorchicBaseDefense) / 50 + 2) * intMultiplierYou / 100)
                 Try
                     prgStarter.Value -= intDamageFromEnemy
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -395,7 +395,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     frmWin.Hide()
                     Exit Sub
                 End Try
-            ElseIf int1Attack = 2 Then
+            ElseIf intEnemyMove = 2 Then
                 intGrowlUsedGoon += 1
                 If intGrowlUsedGoon = 1 Then
                     dbl7TorchicBaseAttack = 8.58
@@ -428,7 +428,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Else
                 Dim intDamageFromEnemy As Integer
-                intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl7TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * int3Dmg / 100)
+                intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl7TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intMultiplierYou / 100)
                 Try
                     prgStarter.Value -= intDamageFromEnemy
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -476,12 +476,12 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Private Sub btnEmber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmber.Click
         Dim intDamageFromEnemy As Integer
         Dim intDamageFromYou As Integer
-        Dim int3Dmg As Integer = RNG.Next(85, 101)
-        Dim int1Attack As Integer = RNG.Next(1, 4)
-        Dim intEnemy3Dmg As Integer = RNG.Next(85, 101)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intEnemyMove As Integer = RNG.Next(1, 4)
+        Dim intMultiplierEnemy As Integer = RNG.Next(85, 101)
         ' The 1.5 × 0.5 product is 0.75, so the smallest hit is 2 × 0.75 × 0.85 = 1.275, which
         ' rounds to 1.
-        intDamageFromYou = CInt((((4.8 * dbl7TorchicBaseSpecialAttack * 40) / dbl6MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 0.5 * int3Dmg / 100)
+        intDamageFromYou = CInt((((4.8 * dbl7TorchicBaseSpecialAttack * 40) / dbl6MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 0.5 * intMultiplierYou / 100)
         Try
             prgRival.Value -= intDamageFromYou
             If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -510,8 +510,8 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ' replaces the halved figure.
             dbl6MudkipBaseAttack = dbl6MudkipBaseAttack / 2
         End If
-        If int1Attack = 1 Then
-            intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl7TorchicBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
+        If intEnemyMove = 1 Then
+            intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl7TorchicBaseDefense) / 50 + 2) * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -528,7 +528,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmWin.Hide()
                 Exit Sub
             End Try
-        ElseIf int1Attack = 2 Then
+        ElseIf intEnemyMove = 2 Then
             intGrowlUsedGoon += 1
             If intGrowlUsedGoon = 1 Then
                 dbl7TorchicBaseAttack = 8.58
@@ -560,7 +560,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
-            intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl7TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
+            intDamageFromEnemy = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl7TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -605,11 +605,11 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Private Sub btnTackle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTackle.Click
         Dim intDamageFromEnemy As Integer
         Dim intDamageFromYou As Integer
-        Dim int3Dmg As Integer = RNG.Next(85, 101)
-        Dim int1Attack As Integer = RNG.Next(1, 4)
-        Dim intEnemy3Dmg As Integer = RNG.Next(85, 101)
-        If int1Attack = 1 Then
-            intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl7MudkipBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intEnemyMove As Integer = RNG.Next(1, 4)
+        Dim intMultiplierEnemy As Integer = RNG.Next(85, 101)
+        If intEnemyMove = 1 Then
+            intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl7MudkipBaseDefense) / 50 + 2) * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -626,7 +626,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmWin.Hide()
                 Exit Sub
             End Try
-        ElseIf int1Attack = 2 Then
+        ElseIf intEnemyMove = 2 Then
             intLeerUsed += 1
             If intLeerUsed = 1 Then
                 dbl7MudkipBaseDefense = 7.92
@@ -658,7 +658,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
-            intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl7MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
+            intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl7MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -685,7 +685,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End Try
         End If
-        intDamageFromYou = CInt((((4.8 * dbl7MudkipBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50 + 2) * int3Dmg / 100)
+        intDamageFromYou = CInt((((4.8 * dbl7MudkipBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50 + 2) * intMultiplierYou / 100)
         Try
             prgRival.Value -= intDamageFromYou
             If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -710,11 +710,11 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Private Sub btnWaterGun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWaterGun.Click
         Dim intDamageFromYou As Integer
         Dim intDamageFromEnemy As Integer
-        Dim int3Dmg As Integer = RNG.Next(85, 101)
-        Dim int1Attack As Integer = RNG.Next(1, 4)
-        Dim intEnemy3Dmg As Integer = RNG.Next(85, 101)
-        If int1Attack = 1 Then
-            intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl7MudkipBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intEnemyMove As Integer = RNG.Next(1, 4)
+        Dim intMultiplierEnemy As Integer = RNG.Next(85, 101)
+        If intEnemyMove = 1 Then
+            intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl7MudkipBaseDefense) / 50 + 2) * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -731,7 +731,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmWin.Hide()
                 Exit Sub
             End Try
-        ElseIf int1Attack = 2 Then
+        ElseIf intEnemyMove = 2 Then
             intLeerUsed += 1
             If intLeerUsed = 1 Then
                 dbl7MudkipBaseDefense = 7.92
@@ -763,7 +763,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
-            intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl7MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
+            intDamageFromEnemy = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl7MudkipBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -790,7 +790,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
         ' The × 0.5 goes with the "Not Very Effective" message. The smallest hit is 2 × 0.75 ×
         ' 0.85 = 1.275, which rounds to 1.
-        intDamageFromYou = CInt((((4.8 * dbl7MudkipBaseSpecialAttack * 40) / dbl6TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 0.5 * int3Dmg / 100)            'The Players Turn.
+        intDamageFromYou = CInt((((4.8 * dbl7MudkipBaseSpecialAttack * 40) / dbl6TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 0.5 * intMultiplierYou / 100)            'The Players Turn.
         Try
             prgRival.Value -= intDamageFromYou
             If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -817,10 +817,10 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Private Sub btnPound_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPound.Click
         Dim intDamageFromYou As Integer
         Dim intDamageFromEnemy As Integer
-        Dim int3Dmg As Integer = RNG.Next(85, 101)
-        Dim int1Attack As Integer = RNG.Next(1, 4)
-        Dim intEnemy3Dmg As Integer = RNG.Next(85, 101)
-        intDamageFromYou = CInt((((4.8 * dbl7TreeckoBaseAttack * 40) / dbl6TorchicBaseDefense) / 50 + 2) * int3Dmg / 100)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intEnemyMove As Integer = RNG.Next(1, 4)
+        Dim intMultiplierEnemy As Integer = RNG.Next(85, 101)
+        intDamageFromYou = CInt((((4.8 * dbl7TreeckoBaseAttack * 40) / dbl6TorchicBaseDefense) / 50 + 2) * intMultiplierYou / 100)
         Try
             prgRival.Value -= intDamageFromYou
             If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -837,8 +837,8 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             frmGameOver.Hide()
             Exit Sub
         End Try
-        If int1Attack = 1 Then
-            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl7TreeckoBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
+        If intEnemyMove = 1 Then
+            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl7TreeckoBaseDefense) / 50 + 2) * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -855,7 +855,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmWin.Hide()
                 Exit Sub
             End Try
-        ElseIf int1Attack = 2 Then
+        ElseIf intEnemyMove = 2 Then
             intGrowlUsedGoon += 1
             If intGrowlUsedGoon = 1 Then
                 ' Growl values come from this fixed table. The sixth entry, 2.75, is the floor.
@@ -888,7 +888,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
-            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl7TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
+            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl7TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -941,8 +941,8 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Private Sub btnLeer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeer.Click
         intLeerUsed += 1
         Dim intDamageFromEnemy As Integer
-        Dim int1Attack As Integer = RNG.Next(1, 4)
-        Dim int3Dmg As Integer = RNG.Next(85, 101)
+        Dim intEnemyMove As Integer = RNG.Next(1, 4)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
         ' Leer sets fixed defense values from this table. The sixth entry, 2.25, is the floor.
         If intLeerUsed = 1 Then
             dbl6TorchicBaseDefense = 5.94
@@ -973,8 +973,8 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             MessageBox.Show("Treecko Used Leer! Foe Torchic's Defense Cannot Fall Any Lower!", "Battle Box", _
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        If int1Attack = 1 Then                                                                              'The Foe Will Choose Between Scratch, Growl, Or Ember.
-            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl7TreeckoBaseDefense) / 50 + 2) * int3Dmg / 100)
+        If intEnemyMove = 1 Then                                                                              'The Foe Will Choose Between Scratch, Growl, Or Ember.
+            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl7TreeckoBaseDefense) / 50 + 2) * intMultiplierYou / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -991,7 +991,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmWin.Hide()
                 Exit Sub
             End Try
-        ElseIf int1Attack = 2 Then
+        ElseIf intEnemyMove = 2 Then
             intGrowlUsedGoon += 1
             If intGrowlUsedGoon = 1 Then
                 dbl7TreeckoBaseAttack = 7.26
@@ -1023,7 +1023,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
-            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl7TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * int3Dmg / 100)
+            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl7TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intMultiplierYou / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -1072,14 +1072,14 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Private Sub btnAbsorb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbsorb.Click
         Dim intDamageFromYou As Integer
         Dim intDamageFromEnemy As Integer
-        Dim int3Dmg As Integer = RNG.Next(85, 101)
-        Dim int1Attack As Integer = RNG.Next(1, 4)
-        Dim intEnemy3Dmg As Integer = RNG.Next(85, 101)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intEnemyMove As Integer = RNG.Next(1, 4)
+        Dim intMultiplierEnemy As Integer = RNG.Next(85, 101)
         ' Absorb uses 20 where the other moves use 40, which halves the first term. The × 0.5 goes
         ' with the "Not Very Effective" message. With special attack and special defense both 10:
         ' 4.8 × 10 × 20 ÷ 10 = 96, ÷ 50 = 1.92, + 2 = 3.92, × 0.75 = 2.94. Roll 100 gives 3 and
         ' roll 85 gives 2.499, so 2.
-        intDamageFromYou = CInt((((4.8 * dbl7TreeckoBaseSpecialAttack * 20) / dbl6TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 0.5 * int3Dmg / 100)
+        intDamageFromYou = CInt((((4.8 * dbl7TreeckoBaseSpecialAttack * 20) / dbl6TorchicBaseSpecialDefense) / 50 + 2) * 1.5 * 0.5 * intMultiplierYou / 100)
         Try
             prgRival.Value -= intDamageFromYou
             If prgRival.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -1106,8 +1106,8 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             frmGameOver.Hide()
             Exit Sub
         End Try
-        If int1Attack = 1 Then
-            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl7TreeckoBaseDefense) / 50 + 2) * intEnemy3Dmg / 100)
+        If intEnemyMove = 1 Then
+            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl7TreeckoBaseDefense) / 50 + 2) * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -1124,7 +1124,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmGameOver.Show()
                 Exit Sub
             End Try
-        ElseIf int1Attack = 2 Then
+        ElseIf intEnemyMove = 2 Then
             intGrowlUsedGoon += 1
             If intGrowlUsedGoon = 1 Then
                 dbl7TreeckoBaseAttack = 7.26
@@ -1156,7 +1156,7 @@ MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
-            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl7TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intEnemy3Dmg / 100)
+            intDamageFromEnemy = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl7TreeckoBaseSpecialDefense) / 50 + 2) * 1.5 * 2 * intMultiplierEnemy / 100)
             Try
                 prgStarter.Value -= intDamageFromEnemy
                 If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()

@@ -73,21 +73,21 @@ Public Class frmBossWurmple
     'Torchic Moves
     Private Sub btnScratch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScratch.Click
         'Generate an RNG for move accuracies.
-        Dim RNGRenband As Integer = RNG.Next(85, 101)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
         ' Only 1 is tested, meaning Wurmple uses Tackle. Any other result counts as String Shot,
         ' which raises intSSUsedWorm.
-        Dim RNGRSS As Integer = RNG.Next(1, 3)
-        ' Each roll is divided by 100, so it scales damage to that percentage. RNGRenband plays
-        ' the same part for the player's move.
-        Dim RNGWurm As Integer = RNG.Next(85, 101)
+        Dim intHit As Integer = RNG.Next(1, 3)
+        ' Each roll is divided by 100, so it scales damage to that percentage. intMultiplierYou
+        ' plays the same part for the player's move.
+        Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
         ' Once String Shot has landed even once, Wurmple moves first on every later turn of the
         ' battle. Before that, the player's move always goes first.
         If intSSUsedWorm >= 1 Then
-            If RNGRSS = 1 Then
+            If intHit = 1 Then
                 ' Wurmple's Tackle follows ((4.4 × attack × 50) / defence / 50 + 2) × roll / 100,
                 ' rounded by CInt. With attack equal to defence this is 4.4 + 2 = 6.4. A roll of
                 ' 85 gives 5.44, so 5 damage, and a roll of 100 gives 6.
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     ' Setting ProgressBar.Value below Minimum throws, so a hit larger than the
                     ' remaining health drops into the Catch. That is the only place a faint is
@@ -109,7 +109,7 @@ Public Class frmBossWurmple
                 End Try
                 ' Scratch uses 40 where Tackle uses 50. With attack equal to defence, 3.52 + 2 =
                 ' 5.52, giving 5 damage at a roll of 85 and 6 at 100.
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -128,7 +128,7 @@ Public Class frmBossWurmple
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
                 MessageBox.Show("Wurmple Used String Shot! Torchic's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -144,7 +144,7 @@ Public Class frmBossWurmple
                 End Try
             End If
         Else
-            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
+            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * intMultiplierYou / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -158,8 +158,8 @@ Public Class frmBossWurmple
                 frmRival.Show()
                 Exit Sub
             End Try
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -208,15 +208,15 @@ Public Class frmBossWurmple
         'Set Counter for buttonGrowl
         intGrowlUsedYou = intGrowlUsedYou + 1
 
-        Dim RNGRSS As Integer = RNG.Next(1, 3)
-        Dim RNGWurm As Integer = RNG.Next(85, 101)
+        Dim intHit As Integer = RNG.Next(1, 3)
+        Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
 
         ' When Wurmple moves first, its Tackle below uses the attack from before this Growl. In
         ' the Else branch, Growl's table runs first, so the Tackle already uses the lowered value.
         If intSSUsedWorm >= 1 Then
             If intStarter = 2 Then
-                If RNGRSS = 1 Then
-                    Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
+                If intHit = 1 Then
+                    Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                     Try
                         prgStarter.Value = prgStarter.Value - intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -236,8 +236,8 @@ Public Class frmBossWurmple
                     MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Else
-                If RNGRSS = 1 Then
-                    Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
+                If intHit = 1 Then
+                    Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                     Try
                         prgStarter.Value = prgStarter.Value - intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -379,8 +379,8 @@ Public Class frmBossWurmple
             End If
 
             If intStarter = 2 Then
-                If RNGRSS = 1 Then
-                    Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
+                If intHit = 1 Then
+                    Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                     Try
                         prgStarter.Value = prgStarter.Value - intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -400,8 +400,8 @@ Public Class frmBossWurmple
                     MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Else
-                If RNGRSS = 1 Then
-                    Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
+                If intHit = 1 Then
+                    Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                     Try
                         prgStarter.Value = prgStarter.Value - intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -441,12 +441,12 @@ Public Class frmBossWurmple
 
     Private Sub btnEmber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmber.Click
         'Generate an RNG for move accuracies.
-        Dim RNGRenband As Integer = RNG.Next(85, 101)
-        Dim RNGRSS As Integer = RNG.Next(1, 3)
-        Dim RNGWurm As Integer = RNG.Next(85, 101)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intHit As Integer = RNG.Next(1, 3)
+        Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
         If intSSUsedWorm >= 1 Then
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -464,7 +464,7 @@ Public Class frmBossWurmple
                 ' Ember reads the special stats and multiplies by 1.5 and 2. With equal special
                 ' attack and special defence, 5.52 × 3 = 16.56, giving 14 damage at a roll of 85
                 ' and 17 at 100.
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * RNGRenband / 100)
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -489,7 +489,7 @@ Public Class frmBossWurmple
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
                 MessageBox.Show("Wurmple Used String Shot! Torchic's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * RNGRenband / 100)
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -509,7 +509,7 @@ Public Class frmBossWurmple
                 End If
             End If
         Else
-            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * RNGRenband / 100)
+            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 2 * intMultiplierYou / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -530,8 +530,8 @@ Public Class frmBossWurmple
                 lblBurn.ForeColor = Color.Red
                 dbl6WurmpleBaseAttack = dbl6WurmpleBaseAttack / 2
             End If
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -571,12 +571,12 @@ Public Class frmBossWurmple
     'Mudkip Moves
     Private Sub btnTackle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTackle.Click
         'Generate an RNG for move accuracies.
-        Dim RNGRenband As Integer = RNG.Next(85, 101)
-        Dim RNGRSS As Integer = RNG.Next(1, 3)
-        Dim RNGWurm As Integer = RNG.Next(85, 101)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intHit As Integer = RNG.Next(1, 3)
+        Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
         If intSSUsedWorm >= 1 Then
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -597,7 +597,7 @@ Public Class frmBossWurmple
             End If
             ' Mudkip's Tackle uses 50, the same as Wurmple's, so with equal stats it deals 5 or 6
             ' damage.
-            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
+            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl6WurmpleBaseDefense / 50) + 2) * intMultiplierYou / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -614,8 +614,8 @@ Public Class frmBossWurmple
         Else
             ' Before String Shot has landed, Mudkip hits first whichever move Wurmple rolls. A
             ' String Shot rolled here takes effect from the next turn.
-            If RNGRSS = 1 Then
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
+            If intHit = 1 Then
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl6WurmpleBaseDefense / 50) + 2) * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -629,7 +629,7 @@ Public Class frmBossWurmple
                     frmRival.Show()
                     Exit Sub
                 End Try
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -645,7 +645,7 @@ Public Class frmBossWurmple
                     Exit Sub
                 End Try
             Else
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseAttack * 50) / dbl6WurmpleBaseDefense / 50) + 2) * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -666,12 +666,12 @@ Public Class frmBossWurmple
     End Sub
     Private Sub btnWaterGun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWaterGun.Click
         'Generate an RNG for move accuracies.
-        Dim RNGRenband As Integer = RNG.Next(85, 101)
-        Dim RNGRSS As Integer = RNG.Next(1, 3)
-        Dim RNGWurm As Integer = RNG.Next(85, 101)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intHit As Integer = RNG.Next(1, 3)
+        Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
         If intSSUsedWorm >= 1 Then
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -688,7 +688,7 @@ Public Class frmBossWurmple
                 End Try
                 ' Water Gun multiplies by 1.5 only. With equal special stats, 5.52 × 1.5 = 8.28,
                 ' giving 7 damage at a roll of 85 and 8 at 100.
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * RNGRenband / 100)
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -705,7 +705,7 @@ Public Class frmBossWurmple
             Else
                 intSSUsedWorm = intSSUsedWorm + 1
                 MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * RNGRenband / 100)
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -721,7 +721,7 @@ Public Class frmBossWurmple
                 End Try
             End If
         Else
-            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * RNGRenband / 100)
+            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * intMultiplierYou / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -735,8 +735,8 @@ Public Class frmBossWurmple
                 frmRival.Show()
                 Exit Sub
             End Try
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -761,12 +761,12 @@ Public Class frmBossWurmple
     'Treecko Moves
     Private Sub btnPound_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPound.Click
         'Generate an RNG for move accuracies.
-        Dim RNGRenband As Integer = RNG.Next(85, 101)
-        Dim RNGRSS As Integer = RNG.Next(1, 3)
-        Dim RNGWurm As Integer = RNG.Next(85, 101)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
+        Dim intHit As Integer = RNG.Next(1, 3)
+        Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
         If intSSUsedWorm >= 1 Then
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -785,7 +785,7 @@ Public Class frmBossWurmple
                 intSSUsedWorm = intSSUsedWorm + 1
                 MessageBox.Show("Wurmple Used String Shot! Treecko's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
-            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
+            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * intMultiplierYou / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -800,7 +800,7 @@ Public Class frmBossWurmple
                 Exit Sub
             End Try
         Else
-            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * RNGRenband / 100)
+            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl6WurmpleBaseDefense / 50) + 2) * intMultiplierYou / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -814,8 +814,8 @@ Public Class frmBossWurmple
                 frmRival.Show()
                 Exit Sub
             End Try
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -841,11 +841,11 @@ Public Class frmBossWurmple
         ' Counted before the table lookup, so the first Leer maps to entry 1.
         intLeerUsed = intLeerUsed + 1
         'Generate an RNG for move accuracies.
-        Dim RNGRSS As Integer = RNG.Next(1, 3)
-        Dim RNGWurm As Integer = RNG.Next(85, 101)
+        Dim intHit As Integer = RNG.Next(1, 3)
+        Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
         If intSSUsedWorm >= 1 Then
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -914,8 +914,8 @@ Public Class frmBossWurmple
                 dbl6WurmpleBaseDefense = 2
                 MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -939,13 +939,13 @@ Public Class frmBossWurmple
     End Sub
     Private Sub btnAbsorb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbsorb.Click
         'Generate an RNG for move accuracies.
-        Dim RNGRSS As Integer = RNG.Next(1, 3)
-        Dim RNGWurm As Integer = RNG.Next(85, 101)
-        Dim RNGRenband As Integer = RNG.Next(85, 101)
+        Dim intHit As Integer = RNG.Next(1, 3)
+        Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
+        Dim intMultiplierYou As Integer = RNG.Next(85, 101)
         ' Treecko's and Mudkip's handlers have no burn tick, because only Ember can set the burn.
         If intSSUsedWorm >= 1 Then
-            If RNGRSS = 1 Then
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
+            If intHit = 1 Then
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -967,7 +967,7 @@ Public Class frmBossWurmple
             ' Absorb uses 20 and a factor of 1.5 × 0.5. With equal special stats, 1.76 + 2 = 3.76,
             ' times 0.75 gives 2.82, so 2 damage at a roll of 85 and 3 at 100. That heals 1 or 1.5
             ' before rounding.
-            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 0.5 * RNGRenband / 100)
+            Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 0.5 * intMultiplierYou / 100)
             Try
                 prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -989,8 +989,8 @@ Public Class frmBossWurmple
                 Exit Sub
             End Try
         Else
-            If RNGRSS = 1 Then
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 0.5 * RNGRenband / 100)
+            If intHit = 1 Then
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 0.5 * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -1005,7 +1005,7 @@ Public Class frmBossWurmple
                     frmRival.Show()
                     Exit Sub
                 End Try
-                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * RNGWurm / 100)
+                Dim intDamageToYou As Integer = CInt((((4.4 * dbl6WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense / 50) + 2) * intMultiplierWorm / 100)
                 Try
                     prgStarter.Value = prgStarter.Value - intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
@@ -1021,7 +1021,7 @@ Public Class frmBossWurmple
                     Exit Sub
                 End Try
             Else
-                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 0.5 * RNGRenband / 100)
+                Dim intDamageToWurmple As Integer = CInt((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl6WurmpleBaseSpecialDefense / 50) + 2) * 1.5 * 0.5 * intMultiplierYou / 100)
                 Try
                     prgWurmple.Value = prgWurmple.Value - intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()

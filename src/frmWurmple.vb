@@ -90,12 +90,12 @@ Public Class frmWurmple
                 ' defense and a roll of 100 gives 3.2 + 2 = 5.2, stored as 5. A roll of 85 gives
                 ' 4.42, stored as 4. The "+ 2" keeps the raw value at 1.7 or more even as attack
                 ' nears zero, so a landed Tackle always removes at least 2 HP.
-                Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
                     ' This subtraction doubles as the faint test. Setting Value below Minimum (0)
                     ' throws ArgumentOutOfRangeException and sends control to the Catch. A result
                     ' of exactly 0 is legal for the bar, so the next line throws for it.
-                    prgStarter.Value -= dblDamageToStarter
+                    prgStarter.Value -= intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -118,9 +118,9 @@ Public Class frmWurmple
                 ' Scratch, with power 40 in the formula. Example: attack equal to defense gives
                 ' 4.4 × 40 / 50 = 3.52, plus 2 = 5.52. Scaled by the roll, that is 4.69 to 5.52,
                 ' stored as 5 or 6, against Wurmple's 18 HP.
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -141,9 +141,9 @@ Public Class frmWurmple
                 intSSUsedWorm += 1
                 MessageBox.Show("Wurmple Used String Shot! Torchic's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ' Wurmple's String Shot turn still lets Torchic attack, after the speed message.
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -160,9 +160,9 @@ Public Class frmWurmple
             ' Counter at 0: Torchic moves before Wurmple. If Torchic's hit makes Wurmple faint,
             ' the turn ends there.
             If intSSUsedWorm = 0 Then
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -175,9 +175,9 @@ Public Class frmWurmple
                     Exit Sub
                 End Try
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -198,9 +198,9 @@ Public Class frmWurmple
                 ' Counter at 4 or more: Wurmple moves first, the same as for 1 to 3. Only the
                 ' String Shot wording differs.
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -219,9 +219,9 @@ Public Class frmWurmple
                     intSSUsedWorm += 1
                     MessageBox.Show("Wurmple Used String Shot! Torchic's Speed Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TorchicBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Scratch!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -275,9 +275,9 @@ Public Class frmWurmple
                 If intHit = 1 Then
                     ' Mudkip is hit through dbl6MudkipBaseDefense. The Torchic branch below uses
                     ' dbl6TorchicBaseDefense with the same formula.
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -296,9 +296,9 @@ Public Class frmWurmple
                 End If
             Else
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -445,9 +445,9 @@ Public Class frmWurmple
                 ' as 5.
                 If intStarter = 2 Then
                     If intHit = 1 Then
-                        Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                        Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
-                            prgStarter.Value -= dblDamageToStarter
+                            prgStarter.Value -= intDamageToYou
                             If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -466,9 +466,9 @@ Public Class frmWurmple
                     End If
                 Else
                     If intHit = 1 Then
-                        Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                        Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
-                            prgStarter.Value -= dblDamageToStarter
+                            prgStarter.Value -= intDamageToYou
                             If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -490,9 +490,9 @@ Public Class frmWurmple
                 ' Counter at 4 or more: Wurmple acts before the drop, as in the 1 to 3 branch.
                 If intStarter = 2 Then
                     If intHit = 1 Then
-                        Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                        Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
-                            prgStarter.Value -= dblDamageToStarter
+                            prgStarter.Value -= intDamageToYou
                             If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -511,9 +511,9 @@ Public Class frmWurmple
                     End If
                 Else
                     If intHit = 1 Then
-                        Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                        Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
-                            prgStarter.Value -= dblDamageToStarter
+                            prgStarter.Value -= intDamageToYou
                             If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -620,9 +620,9 @@ Public Class frmWurmple
         Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
         If intSSUsedWorm >= 1 And intSSUsedWorm < 4 Then
             If intHit = 1 Then
-                Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
-                    prgStarter.Value -= dblDamageToStarter
+                    prgStarter.Value -= intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -639,11 +639,11 @@ Public Class frmWurmple
                 ' factor 2 is paired with the "Super Effective" message. Example: special attack
                 ' equal to special defense gives 5.52 × 3 = 16.56. A roll of 100 gives 16.56,
                 ' stored as 17. A roll of 85 gives 14.08, stored as 14, against Wurmple's 18 HP.
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
                 tmrEmberAnimate.Enabled = True
                 tmrEmberAnimate.Enabled = False
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -666,9 +666,9 @@ Public Class frmWurmple
                 ' String Shot goes first here, and Ember still follows in the same turn.
                 intSSUsedWorm += 1
                 MessageBox.Show("Wurmple Used String Shot! Torchic's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -689,9 +689,9 @@ Public Class frmWurmple
             ' Counter at 0: Ember and the burn step come before Wurmple's reply. If the burn
             ' lands, that Tackle already uses the halved attack.
             If intSSUsedWorm = 0 Then
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -710,9 +710,9 @@ Public Class frmWurmple
                 ' Wurmple's reply comes after Torchic's move and the burn step, and before the
                 ' end-of-turn burn damage.
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -732,9 +732,9 @@ Public Class frmWurmple
             Else
                 If intSSUsedWorm >= 4 Then
                     If intHit = 1 Then
-                        Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                        Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TorchicBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
-                            prgStarter.Value -= dblDamageToStarter
+                            prgStarter.Value -= intDamageToYou
                             If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -747,9 +747,9 @@ Public Class frmWurmple
                             frmZigzagoon.Hide()
                             Exit Sub
                         End Try
-                        Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
+                        Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
                         Try
-                            prgWurmple.Value -= dblDamageToWorm
+                            prgWurmple.Value -= intDamageToWurmple
                             If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -768,9 +768,9 @@ Public Class frmWurmple
                     Else
                         intSSUsedWorm += 1
                         MessageBox.Show("Wurmple Used String Shot! Torchic's Speed Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
+                        Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TorchicBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 2 * intMultiplierYou) / 100)
                         Try
-                            prgWurmple.Value -= dblDamageToWorm
+                            prgWurmple.Value -= intDamageToWurmple
                             If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Torchic Used Ember! It's Super Effective!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -818,9 +818,9 @@ Public Class frmWurmple
         If intSSUsedWorm >= 1 And intSSUsedWorm < 4 Then
             If intHit = 1 Then
                 ' Mudkip's turns use dbl6MudkipBaseDefense for Wurmple's Tackle.
-                Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
-                    prgStarter.Value -= dblDamageToStarter
+                    prgStarter.Value -= intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -839,9 +839,9 @@ Public Class frmWurmple
             End If
             ' Mudkip's Tackle has power 50. Example: attack equal to defense gives 4.4 × 50 / 50 =
             ' 4.4, plus 2 = 6.4. Scaled by the roll, that is 5.44 to 6.4, stored as 5 or 6.
-            Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+            Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
             Try
-                prgWurmple.Value -= dblDamageToWorm
+                prgWurmple.Value -= intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -857,9 +857,9 @@ Public Class frmWurmple
             ' Counter at 0: Mudkip attacks first in both the Tackle and String Shot outcomes.
             If intSSUsedWorm = 0 Then
                 If intHit = 1 Then
-                    Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                    Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                     Try
-                        prgWurmple.Value -= dblDamageToWorm
+                        prgWurmple.Value -= intDamageToWurmple
                         If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -871,9 +871,9 @@ Public Class frmWurmple
                         frmRival.Show()
                         Exit Sub
                     End Try
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -889,9 +889,9 @@ Public Class frmWurmple
                 Else
                     ' Mudkip's hit lands before String Shot raises the counter, so the order
                     ' change starts next turn.
-                    Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                    Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                     Try
-                        prgWurmple.Value -= dblDamageToWorm
+                        prgWurmple.Value -= intDamageToWurmple
                         If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -909,9 +909,9 @@ Public Class frmWurmple
             Else
                 ' Counter at 4 or more: Wurmple acts first, then Mudkip's Tackle always follows.
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -928,9 +928,9 @@ Public Class frmWurmple
                     intSSUsedWorm += 1
                     MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6MudkipBaseAttack * 50) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -957,9 +957,9 @@ Public Class frmWurmple
         Dim intMultiplierWorm As Integer = RNG.Next(85, 101)
         If intSSUsedWorm >= 1 And intSSUsedWorm < 4 Then
             If intHit = 1 Then
-                Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
-                    prgStarter.Value -= dblDamageToStarter
+                    prgStarter.Value -= intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -975,9 +975,9 @@ Public Class frmWurmple
                 ' Water Gun multiplies by 1.5. Example: special attack equal to special defense
                 ' gives 5.52 × 1.5 = 8.28. A roll of 100 gives 8.28, stored as 8. A roll of 85
                 ' gives 7.04, stored as 7.
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -992,9 +992,9 @@ Public Class frmWurmple
             Else
                 intSSUsedWorm += 1
                 MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Sharply Fell!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -1010,9 +1010,9 @@ Public Class frmWurmple
         Else
             ' Counter at 0: Water Gun lands before Wurmple's reply.
             If intSSUsedWorm = 0 Then
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -1026,9 +1026,9 @@ Public Class frmWurmple
                 End Try
                 ' Wurmple's reply uses the same formula as in Tackle, against Mudkip's defense.
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -1048,9 +1048,9 @@ Public Class frmWurmple
             Else
                 If intSSUsedWorm >= 4 Then
                     If intHit = 1 Then
-                        Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                        Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6MudkipBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
-                            prgStarter.Value -= dblDamageToStarter
+                            prgStarter.Value -= intDamageToYou
                             If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -1063,9 +1063,9 @@ Public Class frmWurmple
                             frmZigzagoon.Hide()
                             Exit Sub
                         End Try
-                        Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
+                        Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                         Try
-                            prgWurmple.Value -= dblDamageToWorm
+                            prgWurmple.Value -= intDamageToWurmple
                             If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -1080,9 +1080,9 @@ Public Class frmWurmple
                     Else
                         intSSUsedWorm += 1
                         MessageBox.Show("Wurmple Used String Shot! Mudkip's Speed Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
+                        Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6MudkipBaseSpecialAttack * 40) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * intMultiplierYou) / 100)
                         Try
-                            prgWurmple.Value -= dblDamageToWorm
+                            prgWurmple.Value -= intDamageToWurmple
                             If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Mudkip Used Water Gun!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -1111,9 +1111,9 @@ Public Class frmWurmple
         If intSSUsedWorm >= 2 And intSSUsedWorm < 4 Then
             If intHit = 1 Then
                 ' Treecko's turns use dbl6TreeckoBaseDefense for Wurmple's Tackle.
-                Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
-                    prgStarter.Value -= dblDamageToStarter
+                    prgStarter.Value -= intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -1133,9 +1133,9 @@ Public Class frmWurmple
             ' Pound has power 40 and reads dbl3WurmpleBaseDefense, which Leer lowers. With attack
             ' equal to defense, this is 4.69 to 5.52 before rounding, the same as Scratch. Halving
             ' the defense doubles the 3.52 term, giving 7.04 + 2 = 9.04 at a roll of 100.
-            Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+            Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
             Try
-                prgWurmple.Value -= dblDamageToWorm
+                prgWurmple.Value -= intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Catch ex As Exception
@@ -1150,9 +1150,9 @@ Public Class frmWurmple
         Else
             ' Counter 0 or 1: Pound lands before Wurmple's action.
             If intSSUsedWorm <= 1 Then
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -1165,9 +1165,9 @@ Public Class frmWurmple
                     Exit Sub
                 End Try
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -1187,9 +1187,9 @@ Public Class frmWurmple
             Else
                 If intHit = 1 Then
                     If intHit = 1 Then
-                        Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                        Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                         Try
-                            prgStarter.Value -= dblDamageToStarter
+                            prgStarter.Value -= intDamageToYou
                             If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                             MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Catch ex As Exception
@@ -1208,9 +1208,9 @@ Public Class frmWurmple
                     MessageBox.Show("Wurmple Used String Shot! Treecko's Speed Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 ' After the speed branch above, Pound always lands.
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TreeckoBaseAttack * 40) / dbl3WurmpleBaseDefense) / 50) + 2) * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Treecko Used Pound!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -1238,9 +1238,9 @@ Public Class frmWurmple
         ' Leer deals no damage, so no player roll is drawn.
         If intSSUsedWorm >= 2 And intSSUsedWorm < 4 Then
             If intHit = 1 Then
-                Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
-                    prgStarter.Value -= dblDamageToStarter
+                    prgStarter.Value -= intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -1309,9 +1309,9 @@ Public Class frmWurmple
                     MessageBox.Show("Treecko Used Leer! Foe Wurmple's Defense Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -1330,9 +1330,9 @@ Public Class frmWurmple
                 End If
             Else
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -1385,9 +1385,9 @@ Public Class frmWurmple
         Dim intMultiplierYou As Integer = RNG.Next(85, 101)
         If intSSUsedWorm >= 2 And intSSUsedWorm < 4 Then
             If intHit = 1 Then
-                Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                 Try
-                    prgStarter.Value -= dblDamageToStarter
+                    prgStarter.Value -= intDamageToYou
                     If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
@@ -1408,18 +1408,18 @@ Public Class frmWurmple
             ' message. Example: special attack equal to special defense gives 4.4 × 20 / 50 =
             ' 1.76, plus 2 = 3.76, times 0.75 = 2.82. A roll of 100 gives 2.82, stored as 3. A
             ' roll of 85 gives 2.40, stored as 2.
-            Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
+            Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
             Try
-                prgWurmple.Value -= dblDamageToWorm
+                prgWurmple.Value -= intDamageToWurmple
                 If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                 ' The heal has its own Try, so going over Maximum is handled here. The outer Catch
                 ' then still means only that Wurmple went below 0. If that outer subtraction
                 ' throws, the heal is skipped.
                 Try
-                    ' dblDamageToWorm / 2 is a Double, so the sum is rounded when stored, with
+                    ' intDamageToWurmple / 2 is a Double, so the sum is rounded when stored, with
                     ' halves going to even. Example: a damage of 3 at 10 HP gives 11.5, stored as
                     ' 12. At 11 HP it gives 12.5, stored as 12.
-                    prgStarter.Value += dblDamageToWorm / 2
+                    prgStarter.Value += intDamageToWurmple / 2
                 Catch ex As Exception
                     ' A heal that would pass Maximum throws, so the bar is capped at full HP
                     ' instead.
@@ -1440,12 +1440,12 @@ Public Class frmWurmple
             ' hits the healed total.
             If intSSUsedWorm <= 1 Then
                 If intHit = 1 Then
-                    Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
+                    Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
                     Try
-                        prgWurmple.Value -= dblDamageToWorm
+                        prgWurmple.Value -= intDamageToWurmple
                         If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         Try
-                            prgStarter.Value += dblDamageToWorm / 2
+                            prgStarter.Value += intDamageToWurmple / 2
                         Catch ex As Exception
                             prgStarter.Value = prgStarter.Maximum
                         End Try
@@ -1459,9 +1459,9 @@ Public Class frmWurmple
                         frmRival.Show()
                         Exit Sub
                     End Try
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -1477,12 +1477,12 @@ Public Class frmWurmple
                 Else
                     ' String Shot comes after Absorb, so the faster order only changes from the
                     ' next turn.
-                    Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
+                    Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
                     Try
-                        prgWurmple.Value -= dblDamageToWorm
+                        prgWurmple.Value -= intDamageToWurmple
                         If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         Try
-                            prgStarter.Value += dblDamageToWorm / 2
+                            prgStarter.Value += intDamageToWurmple / 2
                         Catch ex As Exception
                             prgStarter.Value = prgStarter.Maximum
                         End Try
@@ -1502,9 +1502,9 @@ Public Class frmWurmple
             Else
                 ' Counter at 4 or more: Wurmple acts first, then Absorb always follows.
                 If intHit = 1 Then
-                    Dim dblDamageToStarter As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
+                    Dim intDamageToYou As Integer = ((((((3.2 * dbl3WurmpleBaseAttack * 50) / dbl6TreeckoBaseDefense) / 50) + 2) * intMultiplierWorm) / 100)
                     Try
-                        prgStarter.Value -= dblDamageToStarter
+                        prgStarter.Value -= intDamageToYou
                         If prgStarter.Value = 0 Then Throw New ArgumentOutOfRangeException()
                         MessageBox.Show("Wurmple Used Tackle!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Catch ex As Exception
@@ -1521,12 +1521,12 @@ Public Class frmWurmple
                     intSSUsedWorm += 1
                     MessageBox.Show("Wurmple Used String Shot! Treecko's Speed Cannot Fall Any Lower!", "Battle Box", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Dim dblDamageToWorm As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
+                Dim intDamageToWurmple As Integer = ((((((4.4 * dbl6TreeckoBaseSpecialAttack * 20) / dbl3WurmpleBaseSpecialDefense) / 50) + 2) * 1.5 * 0.5 * intMultiplierYou) / 100)
                 Try
-                    prgWurmple.Value -= dblDamageToWorm
+                    prgWurmple.Value -= intDamageToWurmple
                     If prgWurmple.Value = 0 Then Throw New ArgumentOutOfRangeException()
                     Try
-                        prgStarter.Value += dblDamageToWorm / 2
+                        prgStarter.Value += intDamageToWurmple / 2
                     Catch ex As Exception
                         prgStarter.Value = prgStarter.Maximum
                     End Try
